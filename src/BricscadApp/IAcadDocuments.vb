@@ -1,0 +1,33 @@
+Imports System.Reflection
+Imports System.Runtime.InteropServices
+
+Namespace BricscadApp
+
+    ''' <summary>
+    ''' DefaultMember makes Item the default, so docs(i) works. IEnumerable allows For Each over the
+    ''' open documents.
+    ''' </summary>
+    <ComImport(), Guid("CFFD1390-466A-49D9-9EE0-1884E930DFF9"), TypeIdentifier(), DefaultMember("Item")> _
+    Public Interface IAcadDocuments
+        Inherits IEnumerable
+
+        <DispId(0)> _
+        Function Item(<[In](), MarshalAs(UnmanagedType.Struct)> ByVal Index As Object) As <MarshalAs(UnmanagedType.Interface)> AcadDocument
+
+        <DispId(1610743810)> _
+        ReadOnly Property Count() As Integer
+
+        <DispId(1610743812)> _
+        Function Add(<[In](), [Optional](), MarshalAs(UnmanagedType.Struct)> ByVal TemplateName As Object) As <MarshalAs(UnmanagedType.Interface)> AcadDocument
+
+        ''' <summary>
+        ''' ReadOnly and Password are optional VARIANTs. When left out, they pass a missing value,
+        ''' not False or an empty string.
+        ''' </summary>
+        <DispId(1610743813)> _
+        Function Open(<[In](), MarshalAs(UnmanagedType.BStr)> _
+                      ByVal Name As String, <[In](), [Optional](), MarshalAs(UnmanagedType.Struct)> ByVal [ReadOnly] As Object, <[In](), [Optional](), MarshalAs(UnmanagedType.Struct)> ByVal Password As Object) As <MarshalAs(UnmanagedType.Interface)> AcadDocument
+
+    End Interface
+
+End Namespace
