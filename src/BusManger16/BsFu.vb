@@ -176,6 +176,10 @@ Class BsFu
     ''' <summary>
     ''' Reads the global Err object, so it is only meaningful right after an error has set it.
     ''' </summary>
+    Public Shared Sub Fehler(ByVal msg As String, ByVal Titel As String)
+        MsgBox(msg, MsgBoxStyle.Exclamation + MsgBoxStyle.SystemModal + MsgBoxStyle.MsgBoxSetForeground, Titel)
+    End Sub
+
     Public Shared Sub FehlerMeldung(ByRef msg As String)
         MsgBox(vbCr & msg & vbCr & vbCr & vbTab & Sp.Fe(3) & vbTab & Err.Description & vbCr & vbTab & Sp.Fe(4) & vbTab & Err.Number.ToString & vbCr & vbTab & Err.LastDllError & vbCr & vbTab & Err.Source, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal + MsgBoxStyle.MsgBoxSetForeground, Sp.Fe(0))
     End Sub
@@ -551,6 +555,13 @@ Module Definitionen
     Public UrlDateiNamen As String = "BuS.Info"
 
     Public Const AskBlockVersion As Byte = 16
+
+    ''' <summary>Which CAD event ends the wait of CAD.LispBefehlSend.</summary>
+    Public Enum BefehlEnde As Short
+        Sofort
+        LispDias
+        befehlUnterbrechen
+    End Enum
 
     Public StandardVerzeichnisListe As String
 

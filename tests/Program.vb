@@ -1,0 +1,14 @@
+''' <summary>
+''' Runs the tests with xunit's console runner inside this process, so that the program under
+''' test sees no command-line arguments of the runner (its licence check reads them).
+''' </summary>
+Module Program
+    Function Main() As Integer
+        Dim dir As String = AppDomain.CurrentDomain.BaseDirectory
+        Dim runner As Reflection.Assembly = Reflection.Assembly.LoadFrom(IO.Path.Combine(dir, "xunit.console.exe"))
+        Dim args As String() = {GetType(Program).Assembly.Location, "-parallel", "none", "-appdomains", "denied", "-noshadow"}
+        Dim result As Integer = CInt(runner.EntryPoint.Invoke(Nothing, New Object() {args}))
+        Ui.Quit()
+        Return result
+    End Function
+End Module
