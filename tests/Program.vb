@@ -7,6 +7,9 @@ Module Program
         Dim dir As String = AppDomain.CurrentDomain.BaseDirectory
         Dim runner As Reflection.Assembly = Reflection.Assembly.LoadFrom(IO.Path.Combine(dir, "xunit.console.exe"))
         Dim args As String() = {GetType(Program).Assembly.Location, "-parallel", "none", "-appdomains", "denied", "-noshadow"}
+        ' Filters such as "-class SettingsTests" come from TESTS_FILTER: arguments would reach the
+        ' licence check of the program under test.
+        args = args.Concat((If(Environment.GetEnvironmentVariable("TESTS_FILTER"), "")).Split({" "c}, StringSplitOptions.RemoveEmptyEntries)).ToArray()
         Dim result As Integer = CInt(runner.EntryPoint.Invoke(Nothing, New Object() {args}))
         Ui.Quit()
         Return result

@@ -30,7 +30,7 @@ Public Class SettingsTests
                    Assert.Equal("Muster GmbH", Ui.Main.regFirmaW.Text)
                    Assert.Equal("Ulm", Ui.Main.regOrtW.Text)
                    Assert.Equal("BricSys", Ui.Main.regHaendlerW.Text)
-                   Assert.Equal(AnCodeErstellen(), Ui.Main.regAnCodeW.Text)
+                   Assert.Equal(Sicherheit.AnCodeErstellen(), Ui.Main.regAnCodeW.Text)
                End Sub)
     End Sub
 

@@ -15,9 +15,10 @@ Public Class StartTests
     <Fact>
     Public Sub StoredFolderListIsShownAtTheNextStart()
         Ui.Start()
+        Ui.Close()
         Dim ordner As String = Ui.NewFolder()
         Ui.Run(Sub() Reg.Schreiben(BuS.Key, "VerzeichnisListe", "Eigene|" & ordner & "|"))
-        Ui.Restart()
+        Ui.Start(clean:=False)
         Ui.Run(Sub()
                    Assert.Equal(1, Ui.Main.SVL.Rows.Count)
                    Assert.Equal(ordner, Ui.Main.SVL.Rows(0).Cells("SVL_Pfad").Value)

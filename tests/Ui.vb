@@ -3,7 +3,7 @@
 ''' STA thread; Start opens the program through its own start code; Answer closes the next
 ''' message box the way a user would.
 ''' </summary>
-Public Module Ui
+Friend Module Ui
     Private ReadOnly Jobs As New Collections.Concurrent.BlockingCollection(Of Action)
     Private UiThread As Threading.Thread
 
@@ -57,7 +57,7 @@ Public Module Ui
     ''' <summary>Closes a running program (as the user does), then starts it through _start.</summary>
     Public Sub Start(Optional ByVal clean As Boolean = True)
         Run(Sub()
-                Close()
+                Ui.Close()
                 If clean Then
                     Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("Software\ASK_BuS-Manager", False)
                     Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("SOFTWARE\ASK_ELDABEX", False)
@@ -71,11 +71,18 @@ Public Module Ui
         Start(clean:=False)
     End Sub
 
-    Private Sub Close()
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If TypeOf f Is BuS Then f.Close()
-        Next
-        Pump(0.1)
+    ''' <summary>Closes the running program as the user does (it saves its settings).</summary>
+    Public Sub Close()
+        Run(Sub()
+                For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                    If TypeOf f Is BuS Then
+                        ' Mono's grid raises SelectionChanged while the closed window is disposed.
+                        AddHandler f.FormClosed, Sub() DirectCast(f, BuS).aktuall = False
+                        f.Close()
+                    End If
+                Next
+                Pump(0.1)
+            End Sub)
     End Sub
 
     Public Sub Pump(ByVal seconds As Double)

@@ -9,8 +9,7 @@ Namespace AutoCAD
 ''' </summary>
 <ComImport, 
  DefaultMember("Item"), 
- Guid("9A7C0FAB-9E46-46CD-8902-0BDEA01A36BB"), 
- TypeIdentifier> 
+ Guid("9A7C0FAB-9E46-46CD-8902-0BDEA01A36BB")> 
 Public Interface IAcadDocuments
     Inherits IEnumerable
     ''' <summary>
@@ -19,12 +18,11 @@ Public Interface IAcadDocuments
     ''' </summary>
     <DispId(0)> Function Item(<[In], MarshalAs(UnmanagedType.Struct)> ByVal Index As Object) As <MarshalAs(UnmanagedType.Interface)> AcadDocument
     <DispId(1610743810)> ReadOnly Property Count As Integer
-    <DispId(1610743812)> Function Add(<[In], [Optional], MarshalAs(UnmanagedType.Struct)> ByVal TemplateName As Object) As <MarshalAs(UnmanagedType.Interface)> AcadDocument
-    <DispId(1610743813)> Function Open(<[In], MarshalAs(UnmanagedType.BStr)> ByVal Name As String, <[In], [Optional], MarshalAs(UnmanagedType.Struct)> ByVal [ReadOnly] As Object, <[In], [Optional], MarshalAs(UnmanagedType.Struct)> ByVal Password As Object) As <MarshalAs(UnmanagedType.Interface)> AcadDocument
+    <DispId(1610743812)> Function Add(<[In], [Optional], MarshalAs(UnmanagedType.Struct)> Optional ByVal TemplateName As Object = Nothing) As <MarshalAs(UnmanagedType.Interface)> AcadDocument
+    <DispId(1610743813)> Function Open(<[In], MarshalAs(UnmanagedType.BStr)> ByVal Name As String, <[In], [Optional], MarshalAs(UnmanagedType.Struct)> Optional ByVal [ReadOnly] As Object = Nothing, <[In], [Optional], MarshalAs(UnmanagedType.Struct)> Optional ByVal Password As Object = Nothing) As <MarshalAs(UnmanagedType.Interface)> AcadDocument
 End Interface
 
 <ComImport, 
- TypeIdentifier, 
  Guid("57AF73EB-E4F8-407F-962F-63F6FB66CBAF")> 
 Public Interface IAcadLayer
     Inherits IAcadObject
@@ -35,15 +33,13 @@ Public Interface IAcadLayer
 End Interface
 
 <ComImport, 
- Guid("1C961A07-C265-4744-B499-515801B85FE5"), 
- TypeIdentifier> 
+ Guid("1C961A07-C265-4744-B499-515801B85FE5")> 
 Public Interface IAcadMenuGroup
     <DispId(1610743810)> ReadOnly Property Name As <MarshalAs(UnmanagedType.BStr)> String
 End Interface
 
 <ComImport, 
  Guid("97E62B39-098C-4E25-B69D-986159993494"), 
- TypeIdentifier, 
  DefaultMember("Item")> 
 Public Interface IAcadMenuGroups
     Inherits IEnumerable
@@ -53,7 +49,6 @@ End Interface
 
 <ComImport, 
  Guid("BBAD539B-B7E5-498B-8CC3-04920121C717"), 
- TypeIdentifier, 
  DefaultMember("Item")> 
 Public Interface IAcadModelSpace
     Inherits IAcadBlock
@@ -71,14 +66,12 @@ Public Interface IAcadModelSpace
 End Interface
 
 <ComImport, 
- Guid("F0CB0EF7-C052-4EE4-B4E4-9AA2EA21B960"), 
- TypeIdentifier> 
+ Guid("F0CB0EF7-C052-4EE4-B4E4-9AA2EA21B960")> 
 Public Interface IAcadObject
     <DispId(1028)> Sub Delete()
 End Interface
 
 <ComImport, 
- TypeIdentifier, 
  DefaultMember("Item"), 
  Guid("95F5076A-E479-430F-AABF-6807A4ECE050")> 
 Public Interface IAcadPaperSpace
@@ -87,7 +80,6 @@ Public Interface IAcadPaperSpace
 End Interface
 
 <ComImport, 
- TypeIdentifier, 
  DefaultMember("Item"), 
  Guid("7D30B45E-7343-4ECB-9AC2-A9F66090CBB9")> 
 Public Interface IAcadSelectionSet
@@ -98,7 +90,7 @@ Public Interface IAcadSelectionSet
     ''' Every argument after Mode is an optional VARIANT, and any omitted one is passed as a missing
     ''' value.
     ''' </summary>
-    <DispId(10)> Sub [Select](<[In]> ByVal Mode As AcSelect, <[In], [Optional], MarshalAs(UnmanagedType.Struct)> ByVal Point1 As Object, <[In], [Optional], MarshalAs(UnmanagedType.Struct)> ByVal Point2 As Object, <[In], [Optional], MarshalAs(UnmanagedType.Struct)> ByVal FilterType As Object, <[In], [Optional], MarshalAs(UnmanagedType.Struct)> ByVal FilterData As Object)
+    <DispId(10)> Sub [Select](<[In]> ByVal Mode As AcSelect, <[In], [Optional], MarshalAs(UnmanagedType.Struct)> Optional ByVal Point1 As Object = Nothing, <[In], [Optional], MarshalAs(UnmanagedType.Struct)> Optional ByVal Point2 As Object = Nothing, <[In], [Optional], MarshalAs(UnmanagedType.Struct)> Optional ByVal FilterType As Object = Nothing, <[In], [Optional], MarshalAs(UnmanagedType.Struct)> Optional ByVal FilterData As Object = Nothing)
     <DispId(13)> Sub SelectOnScreen(<[In], [Optional], MarshalAs(UnmanagedType.Struct)> ByVal FilterType As Object, <[In], [Optional], MarshalAs(UnmanagedType.Struct)> ByVal FilterData As Object)
     ''' <summary>
     ''' This is the selection set's own Delete with DispId 14. IAcadSelectionSet does not inherit
@@ -109,8 +101,7 @@ End Interface
 
 <ComImport, 
  DefaultMember("Item"), 
- Guid("C660774A-07A2-41F6-8BF8-28038A1745B2"), 
- TypeIdentifier> 
+ Guid("C660774A-07A2-41F6-8BF8-28038A1745B2")> 
 Public Interface IAcadSelectionSets
     Inherits IEnumerable
     <DispId(0)> Function Item(<[In], MarshalAs(UnmanagedType.Struct)> ByVal Index As Object) As <MarshalAs(UnmanagedType.Interface)> AcadSelectionSet
@@ -118,7 +109,7 @@ Public Interface IAcadSelectionSets
     <DispId(2)> Function Add(<[In], MarshalAs(UnmanagedType.BStr)> ByVal Name As String) As <MarshalAs(UnmanagedType.Interface)> AcadSelectionSet
 End Interface
 
-<ComImport, Guid("3DB8D511-D8FE-489F-9DDE-8014C2181874"), TypeIdentifier> 
+<ComImport, Guid("3DB8D511-D8FE-489F-9DDE-8014C2181874")> 
 Public Interface IAcadTable
     Inherits IAcadEntity
     <DispId(1947)> Sub SetCellDataType(<[In]> ByVal row As Integer, <[In]> ByVal col As Integer, ByVal dataType As AcValueDataType, ByVal unitType As AcValueUnitType)
@@ -126,8 +117,7 @@ Public Interface IAcadTable
 End Interface
 
 <ComImport, 
- Guid("7FF32521-BB50-404B-A40A-3DBA629524F3"), 
- TypeIdentifier> 
+ Guid("7FF32521-BB50-404B-A40A-3DBA629524F3")> 
 Public Interface IAcadUCS
     Inherits IAcadObject
     ''' <summary>
@@ -140,15 +130,14 @@ Public Interface IAcadUCS
 End Interface
 
 <ComImport, 
- Guid("1F0D1653-7F4E-4020-9F78-719E0A6520DE"), 
- TypeIdentifier> 
+ Guid("1F0D1653-7F4E-4020-9F78-719E0A6520DE")> 
 Public Interface IAcadUtility
     ''' <summary>
     ''' Prompt is typed Object, not String, so omitting it passes a missing value rather than an
     ''' empty string.
     ''' </summary>
     <DispId(1610743822)> Function GetDistance(<[In], [Optional], MarshalAs(UnmanagedType.Struct)> ByVal Point As Object, <[In], [Optional], MarshalAs(UnmanagedType.Struct)> ByVal Prompt As Object) As Double
-    <DispId(1610743824)> Function GetPoint(<[In], [Optional], MarshalAs(UnmanagedType.Struct)> ByVal Point As Object, <[In], [Optional], MarshalAs(UnmanagedType.Struct)> ByVal Prompt As Object) As <MarshalAs(UnmanagedType.Struct)> Object
+    <DispId(1610743824)> Function GetPoint(<[In], [Optional], MarshalAs(UnmanagedType.Struct)> Optional ByVal Point As Object = Nothing, <[In], [Optional], MarshalAs(UnmanagedType.Struct)> Optional ByVal Prompt As Object = Nothing) As <MarshalAs(UnmanagedType.Struct)> Object
     <DispId(1610743828)> Sub Prompt(<[In], MarshalAs(UnmanagedType.BStr)> ByVal Message As String)
 End Interface
 
@@ -158,7 +147,6 @@ End Interface
 ''' </summary>
 <ComImport, 
  Guid("4DAEDB1C-4E20-4230-87A7-82A21ADCDA11"), 
- TypeIdentifier, 
  InterfaceType(ComInterfaceType.InterfaceIsIDispatch)> 
 Public Interface _DAcadApplicationEvents
     <DispId(18)> Sub EndCommand(<[In], MarshalAs(UnmanagedType.BStr)> ByVal CommandName As String)
@@ -166,11 +154,6 @@ Public Interface _DAcadApplicationEvents
     <DispId(24)> Sub LispCancelled()
 End Interface
 
-''' <summary>
-''' The scope GUID and name must match the interop type exactly, or this delegate is not treated as
-''' equivalent to it.
-''' </summary>
-<TypeIdentifier("852b2d4e-b1f4-4bd6-8672-9993177c1a40", "AutoCAD._DAcadApplicationEvents_EndLispEventHandler")>
 Public Delegate Sub _DAcadApplicationEvents_EndLispEventHandler()
 
 ''' <summary>
@@ -178,8 +161,7 @@ Public Delegate Sub _DAcadApplicationEvents_EndLispEventHandler()
 ''' Adding a handler subscribes to the COM event.
 ''' </summary>
 <ComImport,
-  ComEventInterface(GetType(_DAcadApplicationEvents), GetType(_DAcadApplicationEvents)),
-  TypeIdentifier("852b2d4e-b1f4-4bd6-8672-9993177c1a40", "AutoCAD._DAcadApplicationEvents_Event")>
+  ComEventInterface(GetType(_DAcadApplicationEvents), GetType(_DAcadApplicationEvents))>
 Public Interface _DAcadApplicationEvents_Event
     ''' <summary>
     ''' Each event name must match a method on _DAcadApplicationEvents, otherwise it is never
@@ -190,7 +172,6 @@ Public Interface _DAcadApplicationEvents_Event
     Event LispCancelled As _DAcadApplicationEvents_LispCancelledEventHandler
 End Interface
 
-<TypeIdentifier("852b2d4e-b1f4-4bd6-8672-9993177c1a40", "AutoCAD._DAcadApplicationEvents_LispCancelledEventHandler")>
 Public Delegate Sub _DAcadApplicationEvents_LispCancelledEventHandler()
 
 End Namespace

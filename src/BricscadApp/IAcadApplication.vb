@@ -3,10 +3,9 @@ Imports System.Runtime.InteropServices
 Namespace BricscadApp
 
     ''' <summary>
-    ''' The Guid must equal the interface ID the host registers; TypeIdentifier lets this local copy
-    ''' stand in for that registered type.
+    ''' The Guid must equal the interface ID the host registers.
     ''' </summary>
-    <ComImport(), Guid("D48F17B7-773E-4238-A6C6-B2BBEBAA9A1E"), TypeIdentifier()> _
+    <ComImport(), Guid("D48F17B7-773E-4238-A6C6-B2BBEBAA9A1E")> _
     Public Interface IAcadApplication
 
         <DispId(1)> _

@@ -7,7 +7,7 @@ Namespace BricscadApp
     ''' DefaultMember makes Item the default, so docs(i) works. IEnumerable allows For Each over the
     ''' open documents.
     ''' </summary>
-    <ComImport(), Guid("CFFD1390-466A-49D9-9EE0-1884E930DFF9"), TypeIdentifier(), DefaultMember("Item")> _
+    <ComImport(), Guid("CFFD1390-466A-49D9-9EE0-1884E930DFF9"), DefaultMember("Item")> _
     Public Interface IAcadDocuments
         Inherits IEnumerable
 
@@ -18,7 +18,7 @@ Namespace BricscadApp
         ReadOnly Property Count() As Integer
 
         <DispId(1610743812)> _
-        Function Add(<[In](), [Optional](), MarshalAs(UnmanagedType.Struct)> ByVal TemplateName As Object) As <MarshalAs(UnmanagedType.Interface)> AcadDocument
+        Function Add(<[In](), [Optional](), MarshalAs(UnmanagedType.Struct)> Optional ByVal TemplateName As Object = Nothing) As <MarshalAs(UnmanagedType.Interface)> AcadDocument
 
         ''' <summary>
         ''' ReadOnly and Password are optional VARIANTs. When left out, they pass a missing value,
@@ -26,7 +26,7 @@ Namespace BricscadApp
         ''' </summary>
         <DispId(1610743813)> _
         Function Open(<[In](), MarshalAs(UnmanagedType.BStr)> _
-                      ByVal Name As String, <[In](), [Optional](), MarshalAs(UnmanagedType.Struct)> ByVal [ReadOnly] As Object, <[In](), [Optional](), MarshalAs(UnmanagedType.Struct)> ByVal Password As Object) As <MarshalAs(UnmanagedType.Interface)> AcadDocument
+                      ByVal Name As String, <[In](), [Optional](), MarshalAs(UnmanagedType.Struct)> Optional ByVal [ReadOnly] As Object = Nothing, <[In](), [Optional](), MarshalAs(UnmanagedType.Struct)> Optional ByVal Password As Object = Nothing) As <MarshalAs(UnmanagedType.Interface)> AcadDocument
 
     End Interface
 

@@ -90,6 +90,7 @@ Partial Class BuS
         PB61.AllowDrop = True
         PB62.AllowDrop = True
         PB63.AllowDrop = True
+        PB64.AllowDrop = True
 
         mnuTS.Cursor = Cursors.Hand
 
@@ -330,9 +331,11 @@ Partial Class BuS
             Reg.Schreiben(Key, "SD2", SC2.SplitterDistance)
         End If
         ' The window state is saved in every case and reapplied in BV_Load.
-        Reg.Schreiben(Key, "WS", WindowState)
+        Reg.Schreiben(Key, "WS", CInt(WindowState))
 
         eventArgs.Cancel = False
+        ' Disposing the lists can raise their selection events; the handlers stay quiet then.
+        aktuall = False
         _start.Close()
     End Sub
 

@@ -93,6 +93,7 @@ Class BsFu
         ACadVersion = Reg.Lesen(path, "AcadVersion")
         Reg.Vorgabe(path, "BcadVersion", 0)
         BCadVersion = Reg.Lesen(path, "BcadVersion")
+        CadNr = Reg.Lesen("Einstellungen", "CadNr")
 
         Reg.Vorgabe(path, "InsUnits", 4)
         Reg.Vorgabe(path, "Scale", "1")
@@ -393,6 +394,39 @@ Class BsFu
 
             End Try
         End Using
+    End Function
+
+    ''' <summary>
+    ''' The update file's first line names the newest version, the other lines describe it in
+    ''' HTML. Returns True when that version is newer than the running one; the date is stored
+    ''' only when the file could be read. With anzeigen True the outcome is also shown in a message.
+    ''' </summary>
+    Public Shared Function PrüfenUpdate(ByVal anzeigen As Boolean) As Boolean
+        Dim Zeilen() As String = UpdateDateiLesen().Replace(vbCr, "").Split(vbLf)
+        Dim Neu As Version = Nothing
+        Dim Neuer As Boolean = False
+        Dim Meldung As String
+
+        If Version.TryParse(Zeilen(0).Trim, Neu) Then
+            Reg.Schreiben("Update", "Datum", DateTime.Now.ToShortDateString & " - " & DateTime.Now.ToShortTimeString)
+            Neuer = Neu > My.Application.Info.Version
+        End If
+        If Neu Is Nothing Then
+            Meldung = Sp.BuS(24)
+        ElseIf Neuer Then
+            Meldung = Sp.BuS(22) & " " & Neu.ToString
+        Else
+            Meldung = Sp.BuS(23)
+        End If
+        Meldung &= vbNewLine & Sp.BuS(14) & " " & Reg.Lesen("Update", "Datum").ToString
+
+        If Neuer Then
+            BuS.UpdateBeschreibung.DocumentText = String.Join(vbNewLine, Zeilen, 1, Zeilen.Length - 1)
+        Else
+            BuS.UpdateBeschreibung.DocumentText = "<body bgcolor=""#FFFFE1""><p style='font-size:10.0pt'>" & Meldung.Replace(vbNewLine, "<br>")
+        End If
+        If anzeigen Then MsgBox(Meldung, MsgBoxStyle.Information, Sp.BuS(13))
+        Return Neuer
     End Function
     ''' <summary>
     ''' DownloadFile needs the Temp folder to exist. Any failure returns Nothing. Both list

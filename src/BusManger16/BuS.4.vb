@@ -30,7 +30,7 @@ Partial Class BuS
         End If
     End Sub
 
-    Private Sub mnuDiaEinfügen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDiaEinfügen.Click
+    Private Sub mnuDiaEinfügen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDiaEinfügen.Click, mnuTsOK.Click
         DiaEinfügen(DiaSelectObj)
     End Sub
 
@@ -42,7 +42,7 @@ Partial Class BuS
         ZoomWmf.Show()
         ' Tag holds the slide path without its extension, and ".WMF" is added here. Image.FromFile
         ' keeps the file locked until the image is disposed.
-        ZoomWmf.Bild.Image = System.Drawing.Image.FromFile(DiaSelectObj.Tag & ".WMF")
+        ZoomWmf.Bild.Image = System.Drawing.Image.FromFile((DiaSelectObj.Tag & ".WMF").Replace("\", "/"))
         ' The stored setting is one integer holding alpha and RGB together, turned into the
         ' background colour.
         ZoomWmf.Bild.BackColor = Color.FromArgb(Reg.Lesen("Einstellungen", "HFB"))
@@ -73,8 +73,9 @@ Partial Class BuS
     '----------------------------------------------------------------- prüft ob das Verzeichnis vorhanden ist und löscht ein nicht mehr existierendes Verzeichnis 
     Private Sub SVL_SelectionChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SVL.SelectionChanged
         ' Other handlers set aktuall to False while they change rows themselves, so the selection
-        ' changes caused by that work do not trigger a reload here.
-        If aktuall = True Then
+        ' changes caused by that work do not trigger a reload here. Mono's grid also reports the
+        ' moment a click clears the old selection, with no row selected yet.
+        If aktuall = True And SVL.SelectedRows.Count > 0 Then
             Dim PfadNachPlanen As String
             PfadNachPlanen = SVL.SelectedRows(0).Cells("SVL_Pfad").Value.ToString
             Dim Existiert As Boolean
@@ -123,7 +124,7 @@ Partial Class BuS
         End If '------------------------------------------------------------ aktuall Ende
     End Sub
 
-    Private Sub StartOnlineBibliothek_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StartOnlineBibliothek.Click
+    Private Sub StartOnlineBibliothek_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StartOnlineBibliothek.Click, mnuTsOnlineBil.Click
         OnlineBibliothek.ShowDialog()
     End Sub
 
@@ -241,7 +242,7 @@ Partial Class BuS
         End If
     End Sub
 
-    Private Sub mnuSVLNurAktuelle_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSVLNurAktuelle.Click
+    Private Sub mnuSVLNurAktuelle_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSVLNurAktuelle.Click, mnuTsBereinig.Click
         ' irow is a Short, so the loop covers at most 32767 rows.
         Dim irow As Short
         Dim pfad As String

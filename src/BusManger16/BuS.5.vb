@@ -140,7 +140,7 @@ Partial Friend Class BuS
     ''' and 21 allow fewer than 2 rows, 1 allows fewer than 4, and 2, 12 and 22 have no cap. Any
     ''' other VersionsNr creates nothing.
     ''' </summary>
-    Private Sub mnuListeNeueSeiteErstellen_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuListeNeueSeiteErstellen.Click
+    Private Sub mnuListeNeueSeiteErstellen_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuListeNeueSeiteErstellen.Click, mnuTsNeu.Click
         Dim f As String
         Dim f0 As String
         Dim si, su As String
@@ -784,6 +784,91 @@ Partial Friend Class BuS
         If aktuall Then
             Reg.Schreiben("Einstellungen", "AttinVor", CAD_AttinVor.Checked)
         End If
+    End Sub
+
+    Private Sub CAD_Start_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CAD_Start.Click
+        If aktuall Then CAD.Starten(CadNr)
+    End Sub
+
+    Private Sub CAD_Menü_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CAD_Menü.Click
+        If aktuall Then
+            If CAD.Start(CadNr, True, False) Then CAD.MenüErstellen()
+        End If
+    End Sub
+
+    Private Sub DIA_InfoEinAus_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DIA_InfoEinAus.CheckedChanged
+        If aktuall Then
+            Reg.Schreiben("Einstellungen", "InfoEin", DIA_InfoEinAus.Checked)
+        End If
+    End Sub
+
+    Private Sub DIA_BilderVerschieben_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DIA_BilderVerschieben.CheckedChanged
+        If aktuall Then
+            BilderVerschieben = DIA_BilderVerschieben.Checked
+            Reg.Schreiben("Einstellungen", "BilderVerschieben", BilderVerschieben)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Belegt sets HFB (filled slots and the grid's background), Frei sets HFF (empty slots). The
+    ''' grid is rebuilt so the new colour shows at once.
+    ''' </summary>
+    Private Sub DIA_HintergrundFarbe_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles DIA_HintergrundFarbeBelegt.Click, DIA_HintergrundFarbeFrei.Click
+        If aktuall Then
+            Dim Muster As PictureBox = If(sender Is DIA_HintergrundFarbeBelegt, DIA_AnzeigeFarbeBelegt, DIA_AnzeigeFarbeFrei)
+            Dim Farbe As New ColorDialog
+            Farbe.Color = Muster.BackColor
+            If Farbe.ShowDialog() = DialogResult.OK Then
+                Muster.BackColor = Farbe.Color
+                Reg.Schreiben("Einstellungen", If(sender Is DIA_HintergrundFarbeBelegt, "HFB", "HFF"), Farbe.Color.ToArgb)
+                SC1.Panel1.BackColor = DIA_AnzeigeFarbeBelegt.BackColor
+                If SN_ListeAK() Then DIA_ListeAk()
+            End If
+        End If
+    End Sub
+
+    Private Sub LVN_PfadSpalteEin_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles LVN_PfadSpalteEin.CheckedChanged
+        If aktuall Then
+            Reg.Schreiben("Einstellungen", "PfadSpalteEin", LVN_PfadSpalteEin.Checked)
+            SVL.Columns(1).Visible = LVN_PfadSpalteEin.Checked
+        End If
+    End Sub
+
+    Private Sub LSN_ErweiterteSpaltenEin_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles LSN_ErweiterteSpaltenEin.CheckedChanged
+        If aktuall Then
+            Reg.Schreiben("Einstellungen", "ErweiterteSpaltenEin", LSN_ErweiterteSpaltenEin.Checked)
+            ErweiterteSpaltenEIN(LSN_ErweiterteSpaltenEin.Checked)
+        End If
+    End Sub
+
+    Private Sub PgFensterVordergrund_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles PgFensterVordergrund.CheckedChanged
+        If aktuall Then
+            Reg.Schreiben("Einstellungen", "FensterVorne", PgFensterVordergrund.Checked)
+            TopMost = PgFensterVordergrund.Checked
+        End If
+    End Sub
+
+    Private Sub PgBeimStartPrüfen_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles PgBeimStartPrüfen.CheckedChanged
+        If aktuall Then
+            Reg.Schreiben("Einstellungen", "BeimStartPrüfen", PgBeimStartPrüfen.Checked)
+        End If
+    End Sub
+
+    Private Sub PgButtonSOBAnzeigen_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles PgButtonSOBAnzeigen.CheckedChanged
+        If aktuall Then
+            Reg.Schreiben("Einstellungen", "ButtonSOBAnzeigen", PgButtonSOBAnzeigen.Checked)
+            StartOnlineBibliothek.Visible = PgButtonSOBAnzeigen.Checked
+        End If
+    End Sub
+
+    Private Sub UpdatePrüfen_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles UpdatePrüfen.CheckedChanged
+        If aktuall Then
+            Reg.Schreiben("Update", "Prüfen", UpdatePrüfen.Checked)
+        End If
+    End Sub
+
+    Private Sub UpdateDatenEinmalPrüfen_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles UpdateDatenEinmalPrüfen.Click
+        If aktuall Then PrüfenUpdate(True)
     End Sub
 
 End Class

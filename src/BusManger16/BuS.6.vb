@@ -177,6 +177,114 @@ Partial Class BuS
         Me.Close()
     End Sub
 
+    Private Sub mnuTsErw_Click(ByVal sender As System.Object, _
+       ByVal e As System.EventArgs) Handles mnuTsErw.Click
+        Reg.Schreiben(Key, "TsErw", mnuTsErw.Checked)
+        mnuTsErwAk()
+    End Sub
+
+    Private Sub mnuTsFix_Click(ByVal sender As System.Object, _
+       ByVal e As System.EventArgs) Handles mnuTsFix.Click
+        Reg.Schreiben(Key, "TsFix", mnuTsFix.Checked)
+        mnuTsFixAk()
+    End Sub
+
+    ''' <summary>
+    ''' The four panel buttons in the order of mnuTsTeEiIn: 1 registration, 2 settings, 3 info
+    ''' text, 4 info.
+    ''' </summary>
+    Private Sub mnuTsDemo_Click(ByVal sender As System.Object, _
+       ByVal e As System.EventArgs) Handles mnuTsDemo.Click, mnuTsEin.Click, mnuTsText.Click, mnuTsInf.Click
+        mnuTsTeEiIn(Array.IndexOf({mnuTsDemo, mnuTsEin, mnuTsText, mnuTsInf}, sender) + 1)
+    End Sub
+
+    Private Sub mnuTsAttListe_Click(ByVal sender As System.Object, _
+       ByVal e As System.EventArgs) Handles mnuTsAttListe.Click
+        AttListe.Show()
+    End Sub
+
+    ''' <summary>
+    ''' The drop-downs list the rows of SVL and SNL in their order. Rebuilding a list clears it
+    ''' (index -1) and sets its text while aktuall is False, so only a user's choice acts here. The row
+    ''' is selected as a click does, quietly, and the list's own selection handler then loads it once.
+    ''' </summary>
+    Private Sub mnuTsSVL_SelectedIndexChanged(ByVal sender As System.Object, _
+       ByVal e As System.EventArgs) Handles mnuTsSVL.SelectedIndexChanged
+        If aktuall And mnuTsSVL.SelectedIndex >= 0 Then
+            aktuall = False
+            SVL.ClearSelection()
+            SVL.CurrentCell = SVL.Rows(mnuTsSVL.SelectedIndex).Cells(0)
+            aktuall = True
+            SVL_SelectionChanged(SVL, e)
+        End If
+    End Sub
+
+    Private Sub mnuTsSNL_SelectedIndexChanged(ByVal sender As System.Object, _
+       ByVal e As System.EventArgs) Handles mnuTsSNL.SelectedIndexChanged
+        If aktuall And mnuTsSNL.SelectedIndex >= 0 Then
+            aktuall = False
+            SNL.ClearSelection()
+            SNL.CurrentCell = SNL.Rows(mnuTsSNL.SelectedIndex).Cells("SNL_SP1")
+            aktuall = True
+            SNL_SelectionChanged(SNL, e)
+        End If
+    End Sub
+
+    Private Sub mnuTS_MouseHover(ByVal sender As System.Object, _
+       ByVal e As System.EventArgs) Handles mnuTS.MouseHover, mnuTsSVL.MouseHover, mnuTsSNL.MouseHover
+        Activate()
+    End Sub
+
+    '--------------------------------------------------------------------- Infotext Knöpfe
+    Private Sub mnuTeNext_Click(ByVal sender As System.Object, _
+       ByVal e As System.EventArgs) Handles mnuTeNext.Click
+        InfoTextVorZurück(True)
+    End Sub
+
+    Private Sub mnuTeBack_Click(ByVal sender As System.Object, _
+       ByVal e As System.EventArgs) Handles mnuTeBack.Click
+        InfoTextVorZurück(False)
+    End Sub
+
+    Private Sub mnuTeSichern_Click(ByVal sender As System.Object, _
+       ByVal e As System.EventArgs) Handles mnuTeSichern.Click
+        InfoTextSichern()
+        InfoTextMnuAnzeigen()
+    End Sub
+
+    Private Sub mnuTeLöschen_Click(ByVal sender As System.Object, _
+       ByVal e As System.EventArgs) Handles mnuTeLöschen.Click
+        IO.File.Delete(DiaSelectObj.Tag & ".INFO")
+        InfoTextGeändert = False
+        InfoTextLesen()
+        InfoTextMnuAnzeigen()
+    End Sub
+
+    ''' <summary>
+    ''' Copy keeps the three fields under BuS/Nr, Maß and Text; paste puts them back as a change
+    ''' that waits for saving.
+    ''' </summary>
+    Private Sub mnuTeKopieren_Click(ByVal sender As System.Object, _
+       ByVal e As System.EventArgs) Handles mnuTeKopieren.Click
+        Reg.Schreiben(Key, "Nr", InfoEditTeileNr.Text)
+        Reg.Schreiben(Key, "Maß", InfoEditTeileMaß.Text)
+        Reg.Schreiben(Key, "Text", InfoEditTeileText.Text)
+    End Sub
+
+    Private Sub mnuTeEinfügen_Click(ByVal sender As System.Object, _
+       ByVal e As System.EventArgs) Handles mnuTeEinfügen.Click
+        InfoEditTeileNr.Text = Reg.Lesen(Key, "Nr")
+        InfoEditTeileMaß.Text = Reg.Lesen(Key, "Maß")
+        InfoEditTeileText.Text = Reg.Lesen(Key, "Text")
+        InfoTextGeändert = True
+        InfoTextMnuAnzeigen()
+    End Sub
+
+    Private Sub mnuTeRefListe_Click(ByVal sender As System.Object, _
+       ByVal e As System.EventArgs) Handles mnuTeRefListe.Click
+        DIA_ListeAk()
+    End Sub
+
     Public Sub TimerWerbung_Tick(ByVal sender As Object, _
         ByVal e As System.EventArgs) Handles TimerWerbung.Tick
         ' Stop before changing Interval, and start again afterwards, so the new interval counts
@@ -234,6 +342,7 @@ Partial Class BuS
             Pfad = SelectedPath.Split("\"c)
             aktuall = False
             x = SVL.Rows.Add
+            SVL.CurrentCell = SVL.Rows(x).Cells(0)
             aktuall = True
             ' The display name is the last path segment. Example: "C:\Proj\Seiten" gives "Seiten".
             SVL.Rows(x).Cells("SVL_Bezeichnung").Value = _
@@ -567,7 +676,7 @@ Partial Class BuS
             If ZoomWmf.Visible = True Then
                 ' Tag holds the picture path without extension, and ".WMF" is appended. The
                 ' background colour is the ARGB integer stored as "HFB".
-                ZoomWmf.Bild.Image = System.Drawing.Image.FromFile(BildObj.Tag & ".WMF")
+                ZoomWmf.Bild.Image = System.Drawing.Image.FromFile((BildObj.Tag & ".WMF").Replace("\", "/"))
                 ZoomWmf.Bild.BackColor = _
                     Color.FromArgb(Reg.Lesen("Einstellungen", "HFB"))
             End If

@@ -86,16 +86,16 @@ Partial Class BuS
                         DiaNeuBeschreiben.Refresh()
                     ElseIf tmpWMF = True And tmpDW = True Then
                         DiaNeuBeschreiben.BackColor = ClrGrau
-                        DiaNeuBeschreiben.Image = System.Drawing.Image.FromFile(DiaPfad & aDs(0))
+                        DiaNeuBeschreiben.Image = System.Drawing.Image.FromFile((DiaPfad & aDs(0)).Replace("\", "/"))
                     ElseIf tmpWMF = True And tmpAK = True Then
                         DiaNeuBeschreiben.BackColor = ClrGrau
-                        DiaNeuBeschreiben.Image = System.Drawing.Image.FromFile(DiaPfad & aDs(0))
+                        DiaNeuBeschreiben.Image = System.Drawing.Image.FromFile((DiaPfad & aDs(0)).Replace("\", "/"))
                     ElseIf tmpWMF = False Then
-                        DiaNeuBeschreiben.Image = System.Drawing.Image.FromFile(CStr(Reg.Lesen("Pfad", "App") & "ErrorWMF.wmf"))
+                        DiaNeuBeschreiben.Image = System.Drawing.Image.FromFile(CStr(Reg.Lesen("Pfad", "App") & "ErrorWMF.wmf").Replace("\", "/"))
                     ElseIf tmpDW = False Or tmpAK = False Then
-                        DiaNeuBeschreiben.Image = System.Drawing.Image.FromFile(CStr(Reg.Lesen("Pfad", "App") & "ErrorDWG.wmf"))
+                        DiaNeuBeschreiben.Image = System.Drawing.Image.FromFile(CStr(Reg.Lesen("Pfad", "App") & "ErrorDWG.wmf").Replace("\", "/"))
                     Else
-                        DiaNeuBeschreiben.Image = System.Drawing.Image.FromFile(CStr(Reg.Lesen("Pfad", "App") & "Error.wmf"))
+                        DiaNeuBeschreiben.Image = System.Drawing.Image.FromFile(CStr(Reg.Lesen("Pfad", "App") & "Error.wmf").Replace("\", "/"))
                     End If
                 End If
                 ' The number counts across rows, so cell (row q, column z) gets q × spH + z. For

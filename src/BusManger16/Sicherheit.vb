@@ -159,10 +159,10 @@ Friend Class Sicherheit
             If Ch = "-" Then
                 AkCode += "-"
             Else
-                If Asc(Ch) + RCHash(j) > 90 Then
-                    AkCode += Chr(Asc(Ch) - RCHash(j))
+                If Asc(Ch) + RCHash(j Mod 12) > 90 Then
+                    AkCode += Chr(Asc(Ch) - RCHash(j Mod 12))
                 Else
-                    AkCode += Chr(Asc(Ch) + RCHash(j))
+                    AkCode += Chr(Asc(Ch) + RCHash(j Mod 12))
                 End If
                 j += 1
             End If
@@ -184,10 +184,10 @@ Friend Class Sicherheit
             If Ch = "-" Then
                 RegCode += "-"
             Else
-                If Asc(Ch) + RCHash(j) > 90 Then
-                    RegCode += Chr(Asc(Ch) - RCHash(j))
+                If Asc(Ch) + RCHash(j Mod 12) > 90 Then
+                    RegCode += Chr(Asc(Ch) - RCHash(j Mod 12))
                 Else
-                    RegCode += Chr(Asc(Ch) + RCHash(j))
+                    RegCode += Chr(Asc(Ch) + RCHash(j Mod 12))
                 End If
                 j += 1
             End If
