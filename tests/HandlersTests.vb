@@ -6,7 +6,7 @@ Public Class HandlersTests
 
     ''' <summary>
     ''' A new folder with page "S" of 2 × 2 slots, slots 0 and 2 filled (PB1 and PB9), added to the
-    ''' folder list and chosen in the folder drop-down. Returns the slots' name stem.
+    ''' folder list, which selects it. Returns the slots' name stem.
     ''' </summary>
     Private Shared Function Bibliothek() As String
         Dim ordner As String = Ui.NewFolder()
@@ -16,10 +16,7 @@ Public Class HandlersTests
             IO.File.Copy(Reg.Lesen("Pfad", "App") & "Error.wmf", seite & n & ".WMF")
             IO.File.WriteAllText(seite & n & ".DWG", "")
         Next
-        Ui.Run(Sub()
-                   Ui.Main.SeitenVerzeichnisHinzu(ordner.TrimEnd("\"c))
-                   Ui.Main.mnuTsSVL.SelectedIndex = Ui.Main.SVL.Rows.Count - 1
-               End Sub)
+        Ui.Run(Sub() Ui.Main.SeitenVerzeichnisHinzu(ordner.TrimEnd("\"c)))
         Return seite
     End Function
 
@@ -71,10 +68,14 @@ Public Class HandlersTests
     Public Sub ToolbarSwitchesViewAndPanelsAndActsOnTheLists()
         Ui.Start()
         Dim seite As String = Bibliothek()
+        Bibliothek()
         Ui.Run(Sub()
                    Dim m As BuS = Ui.Main
-                   ' Collapsed view: the drop-downs chose the folder; new page, then back to "S".
-                   Assert.Equal(m.SVL.Rows.Count - 1, m.SVL.SelectedRows(0).Index)
+                   ' Collapsed view: the drop-downs choose the first new folder, then after a new
+                   ' page its page "S" again.
+                   m.mnuTsSVL.SelectedIndex = m.SVL.Rows.Count - 2
+                   Assert.Equal(m.SVL.Rows.Count - 2, m.SVL.SelectedRows(0).Index)
+                   Assert.Equal(seite & "00000", m.PB1.Tag)
                    m.mnuTsNeu.PerformClick()
                    Assert.Equal(2, m.SNL.Rows.Count)
                    Assert.True(IO.File.Exists(seite.Remove(seite.Length - 2) & Sp.Ln(15) & "0_.TXT"))
@@ -95,10 +96,10 @@ Public Class HandlersTests
                    m.mnuTsFix.PerformClick()
                    Assert.Equal(FormBorderStyle.None, m.FormBorderStyle)
 
-                   ' Only the new folder exists; the two listed demo folders are dropped.
+                   ' Only the new folders exist; the two listed demo folders are dropped.
                    box = Ui.Answer(MsgBoxResult.Yes)
                    m.mnuTsBereinig.PerformClick()
-                   Assert.Equal(1, m.SVL.Rows.Count)
+                   Assert.Equal(2, m.SVL.Rows.Count)
                End Sub)
         Ui.Restart()
         Ui.Run(Sub()

@@ -206,14 +206,14 @@ Partial Class BuS
     ''' <summary>
     ''' The drop-downs list the rows of SVL and SNL in their order. Rebuilding a list clears it
     ''' (index -1) and sets its text while aktuall is False, so only a user's choice acts here. The row
-    ''' is selected as a click does, quietly, and the list's own selection handler then loads it once.
+    ''' is selected quietly, and the list's own selection handler then loads it once.
     ''' </summary>
     Private Sub mnuTsSVL_SelectedIndexChanged(ByVal sender As System.Object, _
        ByVal e As System.EventArgs) Handles mnuTsSVL.SelectedIndexChanged
         If aktuall And mnuTsSVL.SelectedIndex >= 0 Then
             aktuall = False
             SVL.ClearSelection()
-            SVL.CurrentCell = SVL.Rows(mnuTsSVL.SelectedIndex).Cells(0)
+            SVL.Rows(mnuTsSVL.SelectedIndex).Selected = True
             aktuall = True
             SVL_SelectionChanged(SVL, e)
         End If
@@ -224,7 +224,7 @@ Partial Class BuS
         If aktuall And mnuTsSNL.SelectedIndex >= 0 Then
             aktuall = False
             SNL.ClearSelection()
-            SNL.CurrentCell = SNL.Rows(mnuTsSNL.SelectedIndex).Cells("SNL_SP1")
+            SNL.Rows(mnuTsSNL.SelectedIndex).Cells("SNL_SP1").Selected = True
             aktuall = True
             SNL_SelectionChanged(SNL, e)
         End If
@@ -342,7 +342,8 @@ Partial Class BuS
             Pfad = SelectedPath.Split("\"c)
             aktuall = False
             x = SVL.Rows.Add
-            SVL.CurrentCell = SVL.Rows(x).Cells(0)
+            SVL.ClearSelection()
+            SVL.Rows(x).Selected = True
             aktuall = True
             ' The display name is the last path segment. Example: "C:\Proj\Seiten" gives "Seiten".
             SVL.Rows(x).Cells("SVL_Bezeichnung").Value = _

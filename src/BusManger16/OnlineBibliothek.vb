@@ -9,15 +9,13 @@ Public Class OnlineBibliothek
         Text = Sp.BuS(0) & " - " & Sp.OB(0)
         mnuTsLaden.Text = Sp.OB(1)
         mnuTsAus.ToolTipText = Sp.Ts(9)
-        PB.Value = 0
-        Liste.Items.Clear()
         Dim Ordner As Array = UpdateDatenVerzeichnisLesen()
         If Ordner Is Nothing Then
             Hinweis.Text = Sp.OB(2)
             mnuTsLaden.Enabled = False
         Else
-            For Each Name As String In Ordner
-                If Name.Trim <> "" Then Liste.Items.Add(Name.Trim)
+            For Each Eintrag As String In Ordner
+                If Eintrag.Trim <> "" Then Liste.Items.Add(Eintrag.Trim)
             Next
             Hinweis.Text = Sp.OB(3)
         End If
