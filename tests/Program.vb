@@ -11,6 +11,13 @@ Module Program
         ' licence check of the program under test.
         args = args.Concat((If(Environment.GetEnvironmentVariable("TESTS_FILTER"), "")).Split({" "c}, StringSplitOptions.RemoveEmptyEntries)).ToArray()
         Dim result As Integer = CInt(runner.EntryPoint.Invoke(Nothing, New Object() {args}))
+        ' Forms left to the finalizers would be disposed after the X connection is gone.
+        Ui.Close()
+        Ui.Run(Sub()
+                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                       f.Dispose()
+                   Next
+               End Sub)
         Ui.Quit()
         Return result
     End Function

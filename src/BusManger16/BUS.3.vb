@@ -331,7 +331,7 @@ Partial Class BuS
             Reg.Schreiben(Key, "SD2", SC2.SplitterDistance)
         End If
         ' The window state is saved in every case and reapplied in BV_Load.
-        Reg.Schreiben(Key, "WS", CInt(WindowState))
+        Reg.Schreiben(Key, "WS", WindowState)
 
         eventArgs.Cancel = False
         ' Disposing the lists can raise their selection events; the handlers stay quiet then.

@@ -93,7 +93,6 @@ Class BsFu
         ACadVersion = Reg.Lesen(path, "AcadVersion")
         Reg.Vorgabe(path, "BcadVersion", 0)
         BCadVersion = Reg.Lesen(path, "BcadVersion")
-        CadNr = Reg.Lesen("Einstellungen", "CadNr")
 
         Reg.Vorgabe(path, "InsUnits", 4)
         Reg.Vorgabe(path, "Scale", "1")
@@ -174,13 +173,13 @@ Class BsFu
 
     End Sub
 
-    ''' <summary>
-    ''' Reads the global Err object, so it is only meaningful right after an error has set it.
-    ''' </summary>
     Public Shared Sub Fehler(ByVal msg As String, ByVal Titel As String)
         MsgBox(msg, MsgBoxStyle.Exclamation + MsgBoxStyle.SystemModal + MsgBoxStyle.MsgBoxSetForeground, Titel)
     End Sub
 
+    ''' <summary>
+    ''' Reads the global Err object, so it is only meaningful right after an error has set it.
+    ''' </summary>
     Public Shared Sub FehlerMeldung(ByRef msg As String)
         MsgBox(vbCr & msg & vbCr & vbCr & vbTab & Sp.Fe(3) & vbTab & Err.Description & vbCr & vbTab & Sp.Fe(4) & vbTab & Err.Number.ToString & vbCr & vbTab & Err.LastDllError & vbCr & vbTab & Err.Source, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal + MsgBoxStyle.MsgBoxSetForeground, Sp.Fe(0))
     End Sub

@@ -10,7 +10,9 @@ Class Reg
         Return Microsoft.Win32.Registry.GetValue(AppKeyLOCAL & AppSubKey & Abschnitt, Namen, Nothing)
     End Function
 
+    ''' <summary>An enum value (such as the window state) is stored as its number.</summary>
     Public Shared Sub Schreiben(ByVal Abschnitt As String, ByVal Namen As String, ByVal Wert As Object)
+        If TypeOf Wert Is [Enum] Then Wert = CInt(Wert)
         Microsoft.Win32.Registry.SetValue(AppKeyLOCAL & AppSubKey & Abschnitt, Namen, Wert)
     End Sub
 

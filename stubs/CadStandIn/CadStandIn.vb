@@ -493,7 +493,9 @@ Public Class Dokument
         Return Zeichnung.Variablen(Name)
     End Function
 
+    ''' <summary>Logged as "SetVariable name value".</summary>
     Public Sub SetVariable(ByVal Name As String, ByVal Value As Object) Implements AutoCAD.IAcadDocument.SetVariable, BricscadApp.IAcadDocument.SetVariable
+        Zeichnung.Schreiben("SetVariable " & Name & " " & If(TypeOf Value Is Array, String.Join(",", Value), Value))
         Zeichnung.Variablen(Name) = Value
     End Sub
 
