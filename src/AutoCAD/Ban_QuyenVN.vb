@@ -87,8 +87,8 @@ Public Interface IAcadSelectionSet
     <DispId(0)> Function Item(<[In], MarshalAs(UnmanagedType.Struct)> ByVal Index As Object) As <MarshalAs(UnmanagedType.Interface)> AcadEntity
     <DispId(2)> ReadOnly Property Name As <MarshalAs(UnmanagedType.BStr)> String
     ''' <summary>
-    ''' Every argument after Mode is an optional VARIANT, and any omitted one is passed as a missing
-    ''' value.
+    ''' Every argument after Mode is an optional VARIANT, and any omitted one is passed as Nothing
+    ''' (an empty VARIANT).
     ''' </summary>
     <DispId(10)> Sub [Select](<[In]> ByVal Mode As AcSelect, <[In], [Optional], MarshalAs(UnmanagedType.Struct)> Optional ByVal Point1 As Object = Nothing, <[In], [Optional], MarshalAs(UnmanagedType.Struct)> Optional ByVal Point2 As Object = Nothing, <[In], [Optional], MarshalAs(UnmanagedType.Struct)> Optional ByVal FilterType As Object = Nothing, <[In], [Optional], MarshalAs(UnmanagedType.Struct)> Optional ByVal FilterData As Object = Nothing)
     <DispId(13)> Sub SelectOnScreen(<[In], [Optional], MarshalAs(UnmanagedType.Struct)> ByVal FilterType As Object, <[In], [Optional], MarshalAs(UnmanagedType.Struct)> ByVal FilterData As Object)
@@ -133,8 +133,8 @@ End Interface
  Guid("1F0D1653-7F4E-4020-9F78-719E0A6520DE")> 
 Public Interface IAcadUtility
     ''' <summary>
-    ''' Prompt is typed Object, not String, so omitting it passes a missing value rather than an
-    ''' empty string.
+    ''' Prompt is typed Object, not String, so omitting it passes Nothing (an empty VARIANT) rather
+    ''' than an empty string.
     ''' </summary>
     <DispId(1610743822)> Function GetDistance(<[In], [Optional], MarshalAs(UnmanagedType.Struct)> ByVal Point As Object, <[In], [Optional], MarshalAs(UnmanagedType.Struct)> ByVal Prompt As Object) As Double
     <DispId(1610743824)> Function GetPoint(<[In], [Optional], MarshalAs(UnmanagedType.Struct)> Optional ByVal Point As Object = Nothing, <[In], [Optional], MarshalAs(UnmanagedType.Struct)> Optional ByVal Prompt As Object = Nothing) As <MarshalAs(UnmanagedType.Struct)> Object

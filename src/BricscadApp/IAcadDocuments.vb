@@ -21,8 +21,8 @@ Namespace BricscadApp
         Function Add(<[In](), [Optional](), MarshalAs(UnmanagedType.Struct)> Optional ByVal TemplateName As Object = Nothing) As <MarshalAs(UnmanagedType.Interface)> AcadDocument
 
         ''' <summary>
-        ''' ReadOnly and Password are optional VARIANTs. When left out, they pass a missing value,
-        ''' not False or an empty string.
+        ''' ReadOnly and Password are optional VARIANTs. When left out, they pass Nothing (an empty
+        ''' VARIANT), not False or an empty string.
         ''' </summary>
         <DispId(1610743813)> _
         Function Open(<[In](), MarshalAs(UnmanagedType.BStr)> _

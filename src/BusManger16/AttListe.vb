@@ -276,7 +276,7 @@ Public Class AttListe
     '========================================
     Private Sub Wahl_Click(sender As Object, e As EventArgs) Handles Wahl.SelectedIndexChanged
         If aktuall = True Then
-            Reg.Schreiben(Key, "Wahl", Wahl.SelectedIndex)
+            Reg.Schreiben(Key, "WAHL", Wahl.SelectedIndex)
             Select Case Wahl.SelectedIndex
                 Case 0 'Möglichst groß
                     Filter.Enabled = True
