@@ -75,11 +75,7 @@ Friend Module Ui
     Public Sub Close()
         Run(Sub()
                 For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                    If TypeOf f Is BuS Then
-                        ' Mono's grid raises SelectionChanged while the closed window is disposed.
-                        AddHandler f.FormClosed, Sub() DirectCast(f, BuS).aktuall = False
-                        f.Close()
-                    End If
+                    If TypeOf f Is BuS Then f.Close()
                 Next
                 Pump(0.1)
             End Sub)
