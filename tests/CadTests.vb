@@ -176,6 +176,7 @@ Public Class CadTests
                    Assert.Equal({Sp.AT(10), Nothing, "Nummer", "Breite", "T1", "885", "T2", "800", "F1", Nothing}, Tabelle.Zellen.Cast(Of Object))
                    Assert.Contains("(defun C:BlockInsertMove", Zeichnung.LogText())
 
+                   Assert.Equal(150, a.Filter.Bounds.Width)
                    a.Filter.Text = "BR"
                    a.mnuTsOK1.PerformClick()
                    Assert.Equal({"NR"}, a.L.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.Name))

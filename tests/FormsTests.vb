@@ -197,9 +197,15 @@ Public Class FormsTests
                    ' The demo keeps at most two folders: one goes first.
                    Ui.Answer(MsgBoxResult.Yes)
                    m.mnuSVLlöschen.PerformClick()
+                   ' Each opening reads the list afresh: once with the server, once without it.
+                   ImDialog(Of OnlineBibliothek)(AddressOf m.mnuTsOnlineBil.PerformClick, Sub(f) Assert.True(f.mnuTsLaden.Enabled))
+                   Halt(web)
+                   ImDialog(Of OnlineBibliothek)(AddressOf m.mnuTsOnlineBil.PerformClick, Sub(f) Assert.False(f.mnuTsLaden.Enabled))
+                   web = Server(StubsWeb())
                    ImDialog(Of OnlineBibliothek)(AddressOf m.mnuTsOnlineBil.PerformClick,
                        Sub(f)
                            Assert.Equal({"Online Muster"}, f.Liste.Items.Cast(Of String)().ToArray())
+                           Assert.True(f.mnuTsLaden.Enabled)
                            f.Liste.SelectedIndex = 0
                            f.mnuTsLaden.PerformClick()
                        End Sub)

@@ -52,7 +52,8 @@ Public Class MainTests
 
                    m.SeitenVerzeichnisHinzu(normen.TrimEnd("\"c))
                    Assert.Equal("N", m.SNL.Rows(0).Cells("SNL_SP1").Value)
-                   m.SeitenVerzeichnisHinzu(teile.TrimEnd("\"c))
+                   ' Mono's folder dialog gives "/" paths; the name is still the last segment.
+                   m.SeitenVerzeichnisHinzu(teile.TrimEnd("\"c).Replace("\", "/"))
                    Assert.Equal({"Normen", "Teile"}, Namen(m))
                    Assert.Equal("S", m.SNL.Rows(0).Cells("SNL_SP1").Value)
                    Assert.NotNull(m.PB1.Image)
@@ -86,12 +87,21 @@ Public Class MainTests
                    Assert.Contains("(Normen)", box.Text)
                    Assert.Equal({"Teile"}, Namen(m))
 
+                   ' A folder gone from disk: one prompt per click; No keeps it, Yes removes it.
                    IO.Directory.Delete(teile, True)
                    m.SeitenVerzeichnisHinzu(normen.TrimEnd("\"c))
-                   box = Ui.Answer(MsgBoxResult.Yes)
+                   box = Ui.Answer(MsgBoxResult.No, 1)
                    Klicken(m.SVL, "SVL_Bezeichnung", 0)
-                   Assert.NotNull(box.Text)
+                   Ui.Pump(1)
+                   Assert.Equal(1, box.Count)
+                   Assert.Equal({"Teile", "Normen"}, Namen(m))
+                   Klicken(m.SVL, "SVL_Bezeichnung", 1)
+                   box = Ui.Answer(MsgBoxResult.Yes, 1)
+                   Klicken(m.SVL, "SVL_Bezeichnung", 0)
+                   Ui.Pump(1)
+                   Assert.Equal(1, box.Count)
                    Assert.Equal({"Normen"}, Namen(m))
+                   Assert.Equal("N", m.SNL.Rows(0).Cells("SNL_SP1").Value)
 
                    box = Ui.Answer(MsgBoxResult.Yes)
                    m.mnuSVLStandard.PerformClick()
@@ -110,6 +120,10 @@ Public Class MainTests
                    Dim neu As String = Sp.Ln(15) & "0"
                    Assert.True(IO.File.Exists(pfad & "AskPbl_" & neu & "_.TXT"))
                    Assert.Equal({"S", neu}, m.SNL.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("SNL_SP1").Value)).ToArray())
+                   ' Clicking a page makes it the folder's selected page.
+                   Klicken(m.SNL, "SNL_SP1", 0)
+                   Klicken(m.SNL, "SNL_SP1", 1)
+                   Assert.Equal(neu, m.SVL.SelectedRows(0).Cells("SVL_SNgewählt").Value)
                    Dim box = Ui.Answer(MsgBoxResult.Ok)
                    m.mnuListeNeueSeiteErstellen.PerformClick()
                    Assert.Equal(Sp.Ln(26), box.Text)
@@ -123,10 +137,17 @@ Public Class MainTests
                    Assert.Equal("A b", m.SNL.Rows(0).Cells("SNL_SP1").Value)
                    Assert.Equal({"AskPbl_A b_.TXT", "AskPbl_A b_00000.DWG", "AskPbl_A b_00000.WMF", "AskPbl_" & neu & "_.TXT"},
                                 IO.Directory.GetFiles(pfad).Select(Function(d) IO.Path.GetFileName(d)).OrderBy(Function(d) d).ToArray())
-                   ' A name already used is refused.
+                   ' An emptied name keeps the old one, files included.
+                   m.SNL.CurrentCell = m.SNL.Rows(0).Cells("SNL_SP1")
+                   m.mnuListeUmbenennen.PerformClick()
+                   m.SNL.EditingControl.Text = ""
+                   m.SNL.EndEdit()
+                   Assert.Equal("A b", m.SNL.Rows(0).Cells("SNL_SP1").Value)
+                   Assert.True(IO.File.Exists(pfad & "AskPbl_A b_00000.WMF"))
+                   ' A name already used, in any case, is refused.
                    m.SNL.CurrentCell = m.SNL.Rows(1).Cells("SNL_SP1")
                    m.mnuListeUmbenennen.PerformClick()
-                   m.SNL.EditingControl.Text = "A b"
+                   m.SNL.EditingControl.Text = "a B"
                    box = Ui.Answer(MsgBoxResult.Ok)
                    m.SNL.EndEdit()
                    Assert.Equal(Sp.Ln(14), box.Text)
@@ -219,8 +240,10 @@ Public Class MainTests
                    Assert.Equal("Winkel|W-1|20", IO.File.ReadAllText(stamm & "00003.INFO"))
                    Assert.False(IO.File.Exists(stamm & "00000.WMF"))
 
-                   Auslösen(m.PB10, "OnClick", EventArgs.Empty)
-                   m.mnuDia.Show(m, 5, 5)
+                   ' A click on a slot, then a right-click: the slot's menu opens.
+                   Auslösen(m.PB10, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 10, 10, 0))
+                   Auslösen(m.PB10, "OnMouseUp", New MouseEventArgs(MouseButtons.Right, 1, 10, 10, 0))
+                   Assert.True(m.mnuDia.Visible)
                    Assert.Equal({False, True, True}, {m.mnuDiaErstellen.Available, m.mnuDiaEinfügen.Available, m.mnuDiaLöschen.Available})
                    m.mnuDia.Close()
                    Dim box = Ui.Answer(MsgBoxResult.Yes)

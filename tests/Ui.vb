@@ -94,17 +94,24 @@ Friend Module Ui
     Public Class ShownBox
         Public Text As String
         Public Caption As String
+        Public Count As Integer
     End Class
 
-    ''' <summary>Answers the next message box shown on the UI thread with the given button.</summary>
-    Public Function Answer(ByVal result As MsgBoxResult) As ShownBox
+    ''' <summary>
+    ''' Answers the next message box shown on the UI thread with the given button; with seconds
+    ''' given, every box shown in that time (Count tells how many).
+    ''' </summary>
+    Public Function Answer(ByVal result As MsgBoxResult, Optional ByVal seconds As Double = 0) As ShownBox
         Dim box As New ShownBox
+        Dim ende As Date = Date.Now.AddSeconds(seconds)
         Run(Sub()
                 Dim timer As New Timer With {.Interval = 50}
                 AddHandler timer.Tick, Sub()
+                                           If seconds > 0 And Date.Now > ende Then timer.Stop()
                                            For Each f As Form In Application.OpenForms
                                                If f.GetType().Name = "MessageBoxForm" Then
-                                                   timer.Stop()
+                                                   If seconds = 0 Then timer.Stop()
+                                                   box.Count += 1
                                                    box.Caption = f.Text
                                                    box.Text = CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f))
                                                    f.DialogResult = CType(result, DialogResult)

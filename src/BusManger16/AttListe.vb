@@ -50,6 +50,8 @@ Public Class AttListe
                 Filter.Enabled = False
         End Select
         Filter.ToolTipText = Sp.AT(4) & vbCrLf & Sp.AT(5)
+        ' Mono lays the tool strip out by the box's preferred width, which is 0 there.
+        Filter.TextBox.MinimumSize = New Size(Filter.Width, 0)
         PB.Visible = False
         '------------------------------------------------Lange Menüzeile
         mnuTS.Cursor = Cursors.Hand

@@ -439,7 +439,6 @@ Partial Class BuS
         PB29.MouseUp, PB28.MouseUp, PB27.MouseUp, PB26.MouseUp, PB25.MouseUp, PB24.MouseUp, PB23.MouseUp, PB22.MouseUp, PB21.MouseUp, PB20.MouseUp, _
         PB19.MouseUp, PB18.MouseUp, PB17.MouseUp, PB16.MouseUp, PB15.MouseUp, PB14.MouseUp, PB13.MouseUp, PB12.MouseUp, PB11.MouseUp, PB10.MouseUp, _
         PB9.MouseUp, PB8.MouseUp, PB7.MouseUp, PB6.MouseUp, PB5.MouseUp, PB4.MouseUp, PB3.MouseUp, PB2.MouseUp
-        If DiaSelectObj.Image IsNot Nothing Then sender.DoDragDrop(DiaSelectObj.Image, DragDropEffects.None)
         If DiaSelectObj.Name <> sender.Name Then DiaMarkieren(sender)
 
         '** Menü mit rechter maus

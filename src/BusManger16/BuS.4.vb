@@ -95,6 +95,10 @@ Partial Class BuS
                     End If
                 End If
             Else '------------------------------------------------------------------------- Verzeichnis nicht vorhanden 
+                ' The prompt and the rebuild change the selection themselves, and Mono raises
+                ' SelectionChanged several times for one click: the handler stays quiet until the
+                ' click is done, so each answer is asked for once and acted on once.
+                aktuall = False
                 Dim MbxErg As Microsoft.VisualBasic.MsgBoxResult
                 MbxErg = MsgBox("Fehler: Falsches Verzeichnis!" & vbNewLine &
                  vbTab & "1. Das Verzeichnis wurde gelöscht" & vbNewLine &
@@ -120,6 +124,7 @@ Partial Class BuS
                         End If
                     End If
                 End If
+                BeginInvoke(Sub() aktuall = True)
             End If '--------------------------------------------------------------------------------------- auf Verzeichnis prüfen Ende
         End If '------------------------------------------------------------ aktuall Ende
     End Sub
@@ -372,7 +377,8 @@ Partial Class BuS
 
     '----------------------------------------------------------------------- Kontextmenü nur aktiv bei der Anzeige in New SeitenListe
     Private Sub SNL_SelectionChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SNL.SelectionChanged
-        If aktuall = True Then
+        ' Mono's grid reports the moment a click clears the old cell, with no cell selected yet.
+        If aktuall = True And SNL.SelectedCells.Count > 0 Then
             InfoTextSichern() '------------------------------------------------ Infotext sichern wenn ein anderer A-R gewählt wird
             Dim ImeName, SUL As String
             Dim R As Short = SNL.SelectedCells(0).RowIndex
@@ -416,10 +422,11 @@ Partial Class BuS
         If SeitennamenVor = SeitennamenNach Then
             '-------------------------------------------------------------------------------------- Name unverändert nichts machen
         Else
-            ' An emptied cell ends the edit with Nothing, so the old name is put back. The rename
-            ' loop below then runs with the old and new names being equal.
-            If SeitennamenNach Is Nothing Then
+            ' An emptied cell ends the edit with Nothing (under Mono with ""), so the old name is
+            ' put back, and the rename loop below runs with the old and new names being equal.
+            If SeitennamenNach = "" Then
                 SNL.Rows(e.RowIndex).Cells("SNL_SP1").Value = SeitennamenVor
+                SeitennamenNach = SeitennamenVor
             Else
                 ' Characters not allowed in file names become spaces. The underscore is replaced
                 ' too, because it marks where the page name starts and ends inside the file names.
@@ -434,10 +441,10 @@ Partial Class BuS
                 SNL.Rows(e.RowIndex).Cells("SNL_SP1").Value = SeitennamenNach
                 '---------------------------------------------------------------------------------- Im akt. Verzeichnis nach dem neuen Namen suchen
                 For i = 0 To AllDateien.Length - 1
-                    ' The duplicate test is case-sensitive and matches "_name_" anywhere in the
-                    ' full path. Renaming to "Intro" is refused if any file contains "_Intro_",
-                    ' but not if one contains "_INTRO_".
-                    If InStr(AllDateien(i).ToString, "_" & SeitennamenNach & "_", CompareMethod.Binary) <> 0 Then
+                    ' The duplicate test ignores case, as the rename match below does, and
+                    ' matches "_name_" anywhere in the full path. Renaming to "Intro" is refused
+                    ' if any file contains "_Intro_" or "_INTRO_".
+                    If InStr(AllDateien(i).ToString, "_" & SeitennamenNach & "_", CompareMethod.Text) <> 0 Then
                         MsgBox(Sp.Ln(14), MsgBoxStyle.Information + MsgBoxStyle.SystemModal + MsgBoxStyle.MsgBoxSetForeground, Sp.BuS(0))
                         SNL.Rows(e.RowIndex).Cells("SNL_SP1").Value = SeitennamenVor
                         aktuall = True
@@ -455,7 +462,7 @@ Partial Class BuS
             AKTDATEI = Reg.Lesen("Pfad", "Temp") & "temp.ASK"
 
             For i = 0 To AllDateien.Length - 1
-                ' Unlike the duplicate test, this match ignores case because both sides are
+                ' Like the duplicate test, this match ignores case because both sides are
                 ' upper-cased. InStr returns 0 only when the text is not found.
                 If InStr(AllDateien(i).ToString.ToUpper, "_" & SeitennamenVor.ToUpper & "_", CompareMethod.Binary) <> 0 Then
                     OrginalName = AllDateien(i)

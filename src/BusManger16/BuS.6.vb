@@ -339,13 +339,14 @@ Partial Class BuS
 
             Dim Pfad As Array = Nothing
             Dim i1 As Array = Nothing
-            Pfad = SelectedPath.Split("\"c)
+            Pfad = SelectedPath.Split("\"c, "/"c)
             aktuall = False
             x = SVL.Rows.Add
             SVL.ClearSelection()
             SVL.Rows(x).Selected = True
             aktuall = True
-            ' The display name is the last path segment. Example: "C:\Proj\Seiten" gives "Seiten".
+            ' The display name is the last path segment. Example: "C:\Proj\Seiten" (Mono:
+            ' "/Proj/Seiten") gives "Seiten".
             SVL.Rows(x).Cells("SVL_Bezeichnung").Value = _
                 Pfad(Pfad.Length - 1).ToString
             SVL.Rows(x).Cells("SVL_Pfad").Value = SelectedPath & "\"

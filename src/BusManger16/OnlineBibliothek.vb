@@ -9,10 +9,12 @@ Public Class OnlineBibliothek
         Text = Sp.BuS(0) & " - " & Sp.OB(0)
         mnuTsLaden.Text = Sp.OB(1)
         mnuTsAus.ToolTipText = Sp.Ts(9)
+        ' Load runs at each opening of the window, so the list is read afresh each time.
+        Liste.Items.Clear()
         Dim Ordner As Array = UpdateDatenVerzeichnisLesen()
+        mnuTsLaden.Enabled = Ordner IsNot Nothing
         If Ordner Is Nothing Then
             Hinweis.Text = Sp.OB(2)
-            mnuTsLaden.Enabled = False
         Else
             For Each Eintrag As String In Ordner
                 If Eintrag.Trim <> "" Then Liste.Items.Add(Eintrag.Trim)

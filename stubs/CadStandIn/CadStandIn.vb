@@ -3,8 +3,10 @@
 ' the UCS table, model space, blocks, selection sets, menu groups, documents), and writes every
 ' command it is sent, with the text of each LISP file that a (load "...") names, to the log file
 ' Zeichnung.Protokoll (CadStandIn.log in the Temp folder). It interprets no LISP. After each
-' command it raises EndCommand and EndLisp. Entities and the user's picks come only from a caller
-' through the members of Zeichnung; with no pick queued, a pick is cancelled.
+' command it raises EndCommand and EndLisp. Entities and the user's picks come from a caller
+' through the members of Zeichnung, and once, when the stand-in is first used, from the optional
+' file Zeichnung.Datei (CadStandIn.txt in the Temp folder); Neu() empties the drawing again. With
+' no pick queued, a pick is cancelled.
 Namespace CadStandIn
 
 ''' <summary>The one running drawing and the stand-in's own members for a caller.</summary>
@@ -28,8 +30,24 @@ Public Class Zeichnung
     ''' <summary>The running applications by ProgId.</summary>
     Public Shared Laufende As Dictionary(Of String, Anwendung)
 
+    ''' <summary>
+    ''' One line per entity or pick: "Block;Name;TAG|Prompt|Value;...", "Element;ObjectName[;Layer]",
+    ''' "Punkt;x,y,z", "Auswahl;n,n,..." (model space entities by number, the first is 1).
+    ''' </summary>
+    Public Shared ReadOnly Datei As String = Path.Combine(Path.GetTempPath(), "CadStandIn.txt")
+
     Shared Sub New()
         Neu()
+        If Not File.Exists(Datei) Then Return
+        For Each Zeile In File.ReadAllLines(Datei)
+            Dim f = Zeile.Split({";"c}, 3)
+            Select Case f(0)
+                Case "Block" : BlockEinfügen(f(1), If(f.Length > 2, f(2).Split(";"c), New String() {}))
+                Case "Element" : ElementEinfügen(f(1), If(f.Length > 2, f(2), "0"))
+                Case "Punkt" : Punkte.Enqueue(Array.ConvertAll(f(1).Split(","c), Function(z) Val(z)))
+                Case "Auswahl" : Auswahlen.Enqueue(Array.ConvertAll(f(1).Split(","c), Function(n) Modellbereich.Elemente(CInt(n) - 1)))
+            End Select
+        Next
     End Sub
 
     ''' <summary>A new empty drawing, no CAD running, an empty log.</summary>
