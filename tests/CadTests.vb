@@ -78,6 +78,9 @@ Public Class CadTests
         Assert.False(Zeichnung.Ebenen(0).Lock)
         Assert.Equal("AskBuSAlt", Zeichnung.AktivesBKS.Name)
         Assert.Equal({5.0, 5.0, 0.0}, Zeichnung.AktivesBKS.Origin)
+        ' AutoCAD trusts the temp folder of the LISP files; SECURELOAD stays on.
+        Assert.Equal(If(Nr = 1, Reg.Lesen("Pfad", "Temp").TrimEnd("\"c), ""), Zeichnung.Variablen("TRUSTEDPATHS"))
+        Assert.DoesNotContain("SECURELOAD", Log)
     End Sub
 
     <Theory, InlineData(1S, False), InlineData(2S, True)>

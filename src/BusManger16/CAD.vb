@@ -57,12 +57,14 @@ Class CAD
 
                     If Start Then
                         Anhalten(0.1)
-                        Dim SECURELOAD As Object = ParameterGet("SECURELOAD")
-                        ' With SECURELOAD at 0, AutoCAD loads executable files from any folder
-                        ' without a warning. LispCodeStart relies on this for its temp LSP files.
+                        Dim TRUSTEDPATHS As String = ParameterGet("TRUSTEDPATHS")
+                        Dim TempPfad As String = Reg.Lesen("Pfad", "Temp").ToString().TrimEnd("\"c)
+                        ' SECURELOAD stays as it is: AutoCAD loads executable files without a
+                        ' warning from trusted folders only. LispCodeStart loads its temp LSP files
+                        ' from the temp folder, so that folder is added to TRUSTEDPATHS.
                         ' Only the AutoCAD branch does this.
-                        If SECURELOAD <> 0 Then
-                            CommandSend("_SECURELOAD 0 ", False)
+                        If Not Split(TRUSTEDPATHS, ";").Contains(TempPfad) Then
+                            ParameterSet("TRUSTEDPATHS", If(TRUSTEDPATHS = "", "", TRUSTEDPATHS & ";") & TempPfad)
                             Anhalten(0.1)
                         End If
                     End If
@@ -492,13 +494,14 @@ Class CAD
                     Next i
 
                 Case 2 'BricsCad
-                    BCadObj.ActiveDocument.SetVariable("clayer", "0")
-                    With BCadObj.ActiveDocument.ActiveLayer
+                    With BCadObj.ActiveDocument.Layers.Item("0")
                         .Lock = False
                         .LayerOn = True
                         .Freeze = False
                     End With
+                    BCadObj.ActiveDocument.SetVariable("clayer", "0")
             End Select
+            Layer0Setzen = True
         Catch ex As Exception
             Layer0Setzen = False
             FehlerMeldung("Layer0Setzen")
@@ -904,15 +907,15 @@ Class CAD
                 CommandSend(Chr(27), False)
 
         End Select
-        ' Filter True makes the temp path usable inside the LISP string. The file is deleted right
-        ' after the load command is sent.
+        ' Filter True makes the temp path usable inside the LISP string. CAD runs the load later,
+        ' so the file is deleted only after the wait below.
         CommandSend("(load""" & Pfadnamen & """)(princ) ", True)
-
-        If File.Exists(Pfadnamen) = True Then File.Delete(Pfadnamen)
 
         ' The trailing space acts as Enter at the command line, so Befehl runs. The wait then ends
         ' on EndLisp or LispCancelled, or at the timeout.
         LispBefehlSend(Befehl & " ", BefehlEnde.LispDias, False)
+
+        If File.Exists(Pfadnamen) = True Then File.Delete(Pfadnamen)
     End Sub
 
     ''' <summary>Macht abfrage nach einem gewisen befehl in cad, befehl wird zumbeispiel 3 mal gestartet bevord cad wieder reagieren kann.</summary>
@@ -965,6 +968,7 @@ Class CAD
                 If linie < 0 Then Weiter = True
                 linie -= 1
             Loop
+            AcadEventsLisp = Nothing
             BcadEventsLisp = Nothing
         End If
     End Function

@@ -60,7 +60,7 @@ Public Class Zeichnung
         Laufende = New Dictionary(Of String, Anwendung)(StringComparer.OrdinalIgnoreCase)
         Variablen = New Dictionary(Of String, Object)(StringComparer.OrdinalIgnoreCase) From {
             {"ATTREQ", 1S}, {"INSUNITS", 4S}, {"CLAYER", "0"}, {"CMDECHO", 1S}, {"FILEDIA", 1S},
-            {"SECURELOAD", 1S}, {"MODEMACRO", ""}, {"TILEMODE", 1S}, {"UCSNAME", ""},
+            {"SECURELOAD", 1S}, {"TRUSTEDPATHS", ""}, {"MODEMACRO", ""}, {"TILEMODE", 1S}, {"UCSNAME", ""},
             {"UCSORG", New Double() {0, 0, 0}}, {"UCSXDIR", New Double() {1, 0, 0}}, {"UCSYDIR", New Double() {0, 1, 0}}}
         Ebenen = New List(Of Ebene) From {New Ebene("0")}
         BKSListe = New List(Of BKS)
