@@ -152,12 +152,18 @@ Public Class MainTests
                    m.SNL.EndEdit()
                    Assert.Equal(Sp.Ln(14), box.Text)
                    Assert.Equal(neu, m.SNL.Rows(1).Cells("SNL_SP1").Value)
+                   ' A page may change the case of its own name.
+                   m.SNL.CurrentCell = m.SNL.Rows(0).Cells("SNL_SP1")
+                   m.mnuListeUmbenennen.PerformClick()
+                   m.SNL.EditingControl.Text = "A B"
+                   m.SNL.EndEdit()
+                   Assert.Contains("AskPbl_A B_00000.WMF", IO.Directory.GetFiles(pfad).Select(Function(d) IO.Path.GetFileName(d)))
 
                    ' Options: a click and the context menu toggle them, the page file follows.
                    m.mnuAlleSpaltenEin.PerformClick()
                    Assert.True(m.SNL.Columns("SNL_SP2").Visible)
                    Dim zeile As Integer = 0
-                   Dim datei As String = pfad & "AskPbl_A b_.TXT"
+                   Dim datei As String = pfad & "AskPbl_A B_.TXT"
                    Auslösen(m.SNL, "OnCellClick", New DataGridViewCellEventArgs(m.SNL.Columns("SNL_SP2").Index, zeile))
                    Assert.Equal("True", IO.File.ReadAllLines(datei)(2))
                    m.SNL.CurrentCell = m.SNL.Rows(zeile).Cells("SNL_SP1")
@@ -185,11 +191,22 @@ Public Class MainTests
                    Assert.False(m.SNL.Columns("SNL_SP2").Visible)
 
                    m.SNL.CurrentCell = m.SNL.Rows(zeile).Cells("SNL_SP1")
+                   ' No keeps the page, and settings are stored as before.
+                   Ui.Answer(MsgBoxResult.No)
+                   m.mnuListeSeiteLöschen.PerformClick()
+                   m.regOrtW.Text = "Ulm"
+                   Assert.Equal("Ulm", Reg.AskLesen("REG", "Ort"))
                    box = Ui.Answer(MsgBoxResult.Yes)
                    m.mnuListeSeiteLöschen.PerformClick()
-                   Assert.Equal(Sp.Ln(16) & vbCrLf & vbCrLf & vbTab & "(A b)", box.Text)
+                   Assert.Equal(Sp.Ln(16) & vbCrLf & vbCrLf & vbTab & "(A B)", box.Text)
                    Assert.Equal({"AskPbl_" & neu & "_.TXT"}, IO.Directory.GetFiles(pfad).Select(Function(d) IO.Path.GetFileName(d)).ToArray())
                    Assert.Equal(1, m.SNL.Rows.Count)
+
+                   ' A folder gone from disk gets no new page, and settings are still stored.
+                   IO.Directory.Delete(pfad, True)
+                   m.mnuListeNeueSeiteErstellen.PerformClick()
+                   m.regOrtW.Text = "Bonn"
+                   Assert.Equal("Bonn", Reg.AskLesen("REG", "Ort"))
                End Sub)
     End Sub
 
@@ -215,6 +232,7 @@ Public Class MainTests
                    Assert.NotNull(m.PB9.Image)
                    Assert.Null(m.PB10.Image)
                    Assert.Equal(frei.ToArgb, m.PB10.BackColor.ToArgb)
+                   Assert.All(m.SLD.Controls.OfType(Of PictureBox), Sub(p) Assert.True(p.AllowDrop))
 
                    Auslösen(m.PB10, "OnClick", EventArgs.Empty)
                    Assert.Same(m.PB10, m.DiaSelectObj)

@@ -443,8 +443,9 @@ Partial Class BuS
                 For i = 0 To AllDateien.Length - 1
                     ' The duplicate test ignores case, as the rename match below does, and
                     ' matches "_name_" anywhere in the full path. Renaming to "Intro" is refused
-                    ' if any file contains "_Intro_" or "_INTRO_".
-                    If InStr(AllDateien(i).ToString, "_" & SeitennamenNach & "_", CompareMethod.Text) <> 0 Then
+                    ' if any file contains "_Intro_" or "_INTRO_", unless the page renamed is
+                    ' "INTRO" itself, whose files then only change case.
+                    If InStr(AllDateien(i).ToString, "_" & SeitennamenNach & "_", CompareMethod.Text) <> 0 And StrComp(SeitennamenNach, SeitennamenVor, CompareMethod.Text) <> 0 Then
                         MsgBox(Sp.Ln(14), MsgBoxStyle.Information + MsgBoxStyle.SystemModal + MsgBoxStyle.MsgBoxSetForeground, Sp.BuS(0))
                         SNL.Rows(e.RowIndex).Cells("SNL_SP1").Value = SeitennamenVor
                         aktuall = True

@@ -179,7 +179,7 @@ Partial Friend Class BuS
         If ok Then
             ' aktuall stays False until the page is written, so the handlers guarded by it ignore
             ' the changes made in between. If the folder does not exist, nothing is written and
-            ' aktuall is left False.
+            ' aktuall is set back to True all the same.
             aktuall = False
             f0 = SVL.Rows(SVL.SelectedRows(0).Index).Cells("SVL_Pfad").Value.ToString
 
@@ -240,6 +240,8 @@ Partial Friend Class BuS
                 If SN_ListeAK() Then DIA_ListeAk()
                 aktuall = True
 
+            Else
+                aktuall = True
             End If
         End If
     End Sub
@@ -265,14 +267,19 @@ Partial Friend Class BuS
             ' Only reached when the answer is not No. The pattern catches every file of this page,
             ' whatever its extension.
             Filenames = IO.Directory.GetFiles(f0, DateiKennung & seite & "_*.*")
-            For i = 0 To Filenames.Length - 1
-                ' Cancelling in the delete dialog throws. The row then stays, although files
-                ' already handled are in the recycle bin.
-                My.Computer.FileSystem.DeleteFile(Filenames(i),
-                               Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs,
-                               Microsoft.VisualBasic.FileIO.RecycleOption.SendToRecycleBin,
-                               Microsoft.VisualBasic.FileIO.UICancelOption.ThrowException)
-            Next
+            Try
+                For i = 0 To Filenames.Length - 1
+                    ' Cancelling in the delete dialog throws and ends the deletion here. The row
+                    ' then stays, although files already handled are in the recycle bin.
+                    My.Computer.FileSystem.DeleteFile(Filenames(i),
+                                   Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs,
+                                   Microsoft.VisualBasic.FileIO.RecycleOption.SendToRecycleBin,
+                                   Microsoft.VisualBasic.FileIO.UICancelOption.ThrowException)
+                Next
+            Catch ex As OperationCanceledException
+                aktuall = True
+                Exit Sub
+            End Try
 
             dummy = SNL.Rows(SNL.SelectedCells(0).RowIndex)
             SNL.Rows.Remove(dummy)
@@ -282,6 +289,8 @@ Partial Friend Class BuS
             ' none remain.
             If SNL.Rows.Count > 0 Then SVL.SelectedCells(2).Value = SNL.Rows(0).Cells("SNL_SP1").Value Else SVL.SelectedCells(2).Value = ""
             If SN_ListeAK() Then DIA_ListeAk()
+        Else
+            aktuall = True
         End If
     End Sub
 
