@@ -81,6 +81,23 @@ Public Class CadTests
         ' AutoCAD trusts the temp folder of the LISP files; SECURELOAD stays on.
         Assert.Equal(If(Nr = 1, Reg.Lesen("Pfad", "Temp").TrimEnd("\"c), ""), Zeichnung.Variablen("TRUSTEDPATHS"))
         Assert.DoesNotContain("SECURELOAD", Log)
+
+        ' With the program's temp folder gone the insert fails; ATTREQ is set back all the same.
+        IO.Directory.Delete(Reg.Lesen("Pfad", "Temp"), True)
+        Dim box = Ui.Answer(MsgBoxResult.Ok)
+        Ui.Run(Sub() Ui.Main.mnuTsOK.PerformClick())
+        Assert.StartsWith(vbCr & Sp.BuS(0) & " #1", box.Text)
+        Assert.Equal(1S, Zeichnung.Variablen("ATTREQ"))
+    End Sub
+
+    <Fact>
+    Public Sub InsertInAFolderWithoutPagesSendsNothing()
+        Starten(2)
+        Ui.Run(Sub()
+                   Ui.Main.SeitenVerzeichnisHinzu(Ui.NewFolder().TrimEnd("\"c))
+                   Ui.Main.mnuTsOK.PerformClick()
+               End Sub)
+        Assert.DoesNotContain("ATTREQ", Zeichnung.LogText())
     End Sub
 
     <Theory, InlineData(1S, False), InlineData(2S, True)>
@@ -224,6 +241,8 @@ Public Class CadTests
         Assert.Equal(Sp.Fe(6), box.Text)
         Assert.False(IO.File.Exists(seite & "00000.DWG"))
         Assert.DoesNotContain("_insert", Zeichnung.LogText())
+        Assert.Equal(1S, Zeichnung.Variablen("ATTREQ"))
+        Assert.Equal("AskBuSAlt", Zeichnung.AktivesBKS.Name)
     End Sub
 
     <Fact>

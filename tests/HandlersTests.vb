@@ -58,9 +58,12 @@ Public Class HandlersTests
                    For Each endung As String In {".WMF", ".DWG", ".INFO"}
                        IO.File.Delete(seite & "00002" & endung)
                    Next
-                   Assert.NotNull(m.PB9.Image)
+                   Dim alt As Image = m.PB9.Image
+                   Assert.NotNull(alt)
                    m.mnuTeRefListe.PerformClick()
                    Assert.Null(m.PB9.Image)
+                   ' The refresh releases the picture it replaces.
+                   Assert.Throws(Of ArgumentException)(Function() alt.Width)
                End Sub)
     End Sub
 

@@ -79,17 +79,19 @@ Partial Class BuS
                     tmpInfo = File.Exists(DiaPfad & aDs(3))
                     ' No file at all gives an empty white cell. A .WMF with a .DWG or .ASK shows
                     ' the preview. A missing .WMF shows ErrorWMF, and a .WMF without .DWG and .ASK
-                    ' shows ErrorDWG.
+                    ' shows ErrorDWG. The old picture is released first, and a preview is read from
+                    ' memory, so its files are not held open while shown.
+                    If DiaNeuBeschreiben.Image IsNot Nothing Then DiaNeuBeschreiben.Image.Dispose() : DiaNeuBeschreiben.Image = Nothing
                     If tmpWMF = False And tmpDW = False And tmpAK = False And tmpInfo = False Then
                         DiaNeuBeschreiben.BackColor = ClrWeiss
                         DiaNeuBeschreiben.Image = Nothing
                         DiaNeuBeschreiben.Refresh()
                     ElseIf tmpWMF = True And tmpDW = True Then
                         DiaNeuBeschreiben.BackColor = ClrGrau
-                        DiaNeuBeschreiben.Image = System.Drawing.Image.FromFile((DiaPfad & aDs(0)).Replace("\", "/"))
+                        DiaNeuBeschreiben.Image = System.Drawing.Image.FromStream(New MemoryStream(File.ReadAllBytes((DiaPfad & aDs(0)).Replace("\", "/"))))
                     ElseIf tmpWMF = True And tmpAK = True Then
                         DiaNeuBeschreiben.BackColor = ClrGrau
-                        DiaNeuBeschreiben.Image = System.Drawing.Image.FromFile((DiaPfad & aDs(0)).Replace("\", "/"))
+                        DiaNeuBeschreiben.Image = System.Drawing.Image.FromStream(New MemoryStream(File.ReadAllBytes((DiaPfad & aDs(0)).Replace("\", "/"))))
                     ElseIf tmpWMF = False Then
                         DiaNeuBeschreiben.Image = System.Drawing.Image.FromFile(CStr(Reg.Lesen("Pfad", "App") & "ErrorWMF.wmf").Replace("\", "/"))
                     ElseIf tmpDW = False Or tmpAK = False Then
@@ -132,8 +134,11 @@ Partial Class BuS
         Dim TrueLocLa As Boolean
         Dim InfoText As Object = Nothing
         Dim tmpValue As Double
+        Dim tmpAtt As Object = Nothing
 
         'Auswahl Schablonentabellenzeile
+        ' Without a selected page (e.g. a folder without pages) there is nothing to insert.
+        If SNL.SelectedCells.Count = 0 Then Exit Sub
         Zeile = CShort(SNL.SelectedCells(0).RowIndex)
 
         'Blobwert min/max
@@ -159,8 +164,8 @@ Partial Class BuS
                 CAD.BksSichernWsetzen()
 
                 ' ATTREQ is saved and set to 0 so the insert does not prompt for attribute values.
-                ' The saved value is put back after the post-processing.
-                Dim tmpAtt As Object = CAD.ParameterGet("ATTREQ")
+                ' The saved value is put back at the end, also when the insert stops or fails.
+                tmpAtt = CAD.ParameterGet("ATTREQ")
                 CAD.ParameterSet("ATTREQ", 0)
 
                 'Maßeinheit Zoll
@@ -186,8 +191,8 @@ Partial Class BuS
                             muBytes = IO.File.ReadAllBytes(Weg2ASK)
 
                             ' Only .ASK files whose byte 10 is at most 16 are converted. Any other
-                            ' value shows a message, brings the form back and stops without
-                            ' inserting.
+                            ' value shows a message, brings the form back and skips to the
+                            ' restore at the end without inserting.
                             If muBytes(10) <= 16 Then
                                 Select Case muBytes(9)
                                     Case 0
@@ -228,14 +233,14 @@ Partial Class BuS
                                 MsgBox(Sp.CAD(38), MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxSetForeground + MsgBoxStyle.SystemModal, Sp.BuS(0))
                                 Me.Visible = True
                                 AppActivate(Me.Text)
-                                Exit Sub
+                                GoTo Zurücksetzen
                             End If
 
                         Case Else
                             MsgBox(Sp.Fe(6), MsgBoxStyle.Information + MsgBoxStyle.MsgBoxSetForeground + MsgBoxStyle.SystemModal, Sp.BuS(0))
                             Me.Visible = True
                             AppActivate(Me.Text)
-                            Exit Try
+                            GoTo Zurücksetzen
 
                     End Select
                 End If
@@ -402,16 +407,19 @@ TLer:
 
                 Catch ex As Exception
                 End Try
+Zurücksetzen:
                 CAD.ParameterSet("ATTREQ", tmpAtt)
                 CAD.BksSetzen()
                 CAD.StatusAnzeige("")
             End If
         Catch ex As Exception
-            ' Error &H80200058 is not reported. The UCS and status text are reset in every case.
+            ' Error &H80200058 is not reported. ATTREQ (once saved), the UCS and status text are
+            ' reset in every case.
             If Err.Number <> &H80200058 Then
                 FehlerMeldung(Sp.BuS(0) & " #1")
             End If
             Try
+                If tmpAtt IsNot Nothing Then CAD.ParameterSet("ATTREQ", tmpAtt)
                 CAD.BksSetzen()
                 CAD.StatusAnzeige("")
             Catch ex2 As Exception
