@@ -118,6 +118,13 @@ Public Class CadTests
         Assert.Contains("(COMMAND""_WMFOUT""""" & Pfad & ".Wmf""" & If(Nr = 1, """_all""""""", "") & ") ", Log)
         Assert.Equal(Not AttInVorschau, Log.Contains("ATTDEF"))
         Assert.Contains("(BS_MakeBlock)", Log)
+
+        ' With the temp folder gone the Lisp never runs, so no undo goes back past the user's work.
+        IO.Directory.Delete(Reg.Lesen("Pfad", "Temp"), True)
+        Dim box = Ui.Answer(MsgBoxResult.Ok)
+        Ui.Run(Sub() Klick(Ui.Main.PB2, Doppelt:=True))
+        Assert.StartsWith(vbCr & Sp.BuS(0) & " #4", box.Text)
+        Assert.DoesNotContain("_undo _B", Zeichnung.LogText())
     End Sub
 
     <Theory, InlineData(1S), InlineData(2S)>

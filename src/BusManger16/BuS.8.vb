@@ -17,6 +17,7 @@ Partial Class BuS
         Dim endungen As Short
         Dim endung() As String = {".DWG", ".ASK", ".INFO", ".WMF"}
         Dim CadIsStarted As Boolean = False
+        Dim LispGestartet As Boolean = False
 
         ' Backslashes become forward slashes because a backslash in a Lisp string starts an
         ' escape.
@@ -114,6 +115,7 @@ Partial Class BuS
                     ' The Lisp run must stay between BksSichernWsetzen and BksSetzen.
                     CAD.BksSichernWsetzen()
                     CAD.LispCodeStart(Lisp, "(BS_MakeBlock)", False)
+                    LispGestartet = True
                     CAD.BksSetzen()
 
                     DIA_ListeAk()
@@ -128,9 +130,9 @@ Partial Class BuS
                 Me.Visible = True
                 Try
                     CAD.StatusAnzeige("")
-                    ' Rolls back to the undo mark in case the Lisp failed partway. Errors here are
-                    ' ignored.
-                    CAD.CommandSend("_undo _B ", False)
+                    ' Rolls back to the undo mark in case the Lisp failed partway; before the Lisp
+                    ' has run there is no mark of its own to go back to. Errors here are ignored.
+                    If LispGestartet Then CAD.CommandSend("_undo _B ", False)
                 Catch
                 End Try
             End Try
@@ -188,7 +190,7 @@ Partial Class BuS
                         SVL.Rows(SvlActInd).Selected = True
                     Else
                         SVL.Rows(SVL.Rows.Count - 1).Selected = True
-                        Reg.Schreiben(Key, "VerzeichnisListeIndex", SvlActInd)
+                        Reg.Schreiben(Key, "VerzeichnisListeIndex", SVL.Rows.Count - 1)
                     End If
 
                     If Reg.Lesen(Key, "SVL_Sort") = "Descending" Then
@@ -277,7 +279,7 @@ Partial Class BuS
             ' An empty path means the folder entry is unusable, so the user is offered to remove
             ' it.
             If Pfad = "" Then
-                ItmP = SVL.Rows(SVL.SelectedRows(0).Index).Cells("SVL_Pfad").Value.ToString()
+                ItmP = SVL.Rows(SVL.SelectedRows(0).Index).Cells("SVL_Bezeichnung").Value.ToString()
                 If MsgBox(Fe(7) & vbCr & vbCr & "( " & Pfad & " )" & vbCr & vbCr & Ln(21) & vbCrLf & vbCrLf & vbTab & "(" & ItmP & ")", vbYesNo + vbQuestion + vbSystemModal + vbMsgBoxSetForeground, Sp.BuS(0)) = vbYes Then
                     GriffRow = SVL.SelectedRows(0)
                     SVL.Rows.Remove(GriffRow)
@@ -408,6 +410,7 @@ Partial Class BuS
                 InfoTextGeändert = False
             End If
         Catch ex As Exception
+            FehlerMeldung(Sp.BuS(0) & " #2")
         End Try
 
     End Sub
