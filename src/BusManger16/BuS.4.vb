@@ -40,9 +40,9 @@ Partial Class BuS
 
     Private Sub mnuDiaZoom_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDiaZoom.Click
         ZoomWmf.Show()
-        ' Tag holds the slide path without its extension, and ".WMF" is added here. Image.FromFile
-        ' keeps the file locked until the image is disposed.
-        ZoomWmf.Bild.Image = System.Drawing.Image.FromFile((DiaSelectObj.Tag & ".WMF").Replace("\", "/"))
+        ' Tag holds the slide path without its extension, and ".WMF" is added here. The picture is
+        ' read from memory, so the file is not held open while it is shown.
+        ZoomWmf.Bild.Image = System.Drawing.Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes((DiaSelectObj.Tag & ".WMF").Replace("\", "/"))))
         ' The stored setting is one integer holding alpha and RGB together, turned into the
         ' background colour.
         ZoomWmf.Bild.BackColor = Color.FromArgb(Reg.Lesen("Einstellungen", "HFB"))

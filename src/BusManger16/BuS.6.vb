@@ -678,7 +678,7 @@ Partial Class BuS
             If ZoomWmf.Visible = True Then
                 ' Tag holds the picture path without extension, and ".WMF" is appended. The
                 ' background colour is the ARGB integer stored as "HFB".
-                ZoomWmf.Bild.Image = System.Drawing.Image.FromFile((BildObj.Tag & ".WMF").Replace("\", "/"))
+                ZoomWmf.Bild.Image = System.Drawing.Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes((BildObj.Tag & ".WMF").Replace("\", "/"))))
                 ZoomWmf.Bild.BackColor = _
                     Color.FromArgb(Reg.Lesen("Einstellungen", "HFB"))
             End If
