@@ -207,6 +207,9 @@ Public Class CadTests
                    a.Filter.Text = "BR"
                    a.mnuTsOK1.PerformClick()
                    Assert.Equal({"NR"}, a.L.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.Name))
+                   a.Filter.Text = "NR"
+                   a.mnuTsOK1.PerformClick()
+                   Assert.Equal({"885", "800"}, a.L.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(0).Value))
                    a.Wahl.SelectedIndex = 1
                    a.mnuTsOK1.PerformClick()
                    Assert.Equal({"Fenster", "1", "Tür", "2"}, a.L.Rows.Cast(Of DataGridViewRow).SelectMany(Function(r) {r.Cells(0).Value, r.Cells(1).Value}))

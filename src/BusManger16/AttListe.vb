@@ -354,6 +354,7 @@ Public Class AttListe
                         For r = 0 To Sel.count - 1
                             PB.Value += 1
                             AA = GetAttributes(Sel(r))
+                            APos = -1
                             For e = 0 To AA.Anzahl
                                 FN = AA.La(e).BE 'Feld Name
                                 ' StartsWith("") is always true, so without the second test an
@@ -368,10 +369,10 @@ Public Class AttListe
                                         Ind = L.Columns.Add(FN, AttN) ' Irgendwas, Attributname in Zeile 0 
                                         L.Columns.Item(Ind).ToolTipText = Sp.AT(8) & "'" & FN & "'" & vbCrLf & Sp.AT(7)
                                     End If
-                                    ' A new grid row starts at each reference's first attribute,
-                                    ' and the following attributes of that reference fill the same
-                                    ' row.
-                                    If e = 0 Then
+                                    ' A new grid row starts at each reference's first attribute
+                                    ' that the filter lets through, and the following attributes
+                                    ' of that reference fill the same row.
+                                    If APos = -1 Then
                                         APos = L.Rows.Add() 'numerischer Indexwert geht von 0 aufwärts
                                     End If
                                     L.Rows.Item(APos).Cells(FN).Value = Name
