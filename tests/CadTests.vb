@@ -213,6 +213,8 @@ Public Class CadTests
                    a.Wahl.SelectedIndex = 1
                    a.mnuTsOK1.PerformClick()
                    Assert.Equal({"Fenster", "1", "Tür", "2"}, a.L.Rows.Cast(Of DataGridViewRow).SelectMany(Function(r) {r.Cells(0).Value, r.Cells(1).Value}))
+                   a.mnuTsOK2.PerformClick()
+                   Assert.True(a.Visible And a.L.Enabled And a.mnuTS.Enabled)
                    a.Close()
                End Sub)
     End Sub

@@ -346,7 +346,8 @@ Public Class AttListe
                     Me.Visible = True
                     AppActivate(Me.Text)
                 End If
-                Select Case CInt(Reg.Lesen(Key, "WAHL"))
+                ' A cancelled pick gives Nothing, and then nothing is listed.
+                Select Case If(Sel Is Nothing, -1, CInt(Reg.Lesen(Key, "WAHL")))
                     Case 0 'möglichst einzelne Block referenzen aufzulisen
                         PB.Visible = True
                         PB.Maximum = Sel.count

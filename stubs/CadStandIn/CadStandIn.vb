@@ -893,9 +893,9 @@ Public Class Auswahlsatz
         [Select](CInt(Mode), Point1, Point2, FilterType, FilterData)
     End Sub
 
-    ''' <summary>The next queued pick, filtered; none queued is a pick ended with nothing.</summary>
+    ''' <summary>The next queued pick, filtered; none queued is a cancelled pick.</summary>
     Public Sub SelectOnScreen(Optional ByVal FilterType As Object = Nothing, Optional ByVal FilterData As Object = Nothing) Implements AutoCAD.IAcadSelectionSet.SelectOnScreen, BricscadApp.IAcadSelectionSet.SelectOnScreen
-        If Zeichnung.Auswahlen.Count = 0 Then Return
+        If Zeichnung.Auswahlen.Count = 0 Then Throw New COMException("Cancelled", &H80020009)
         Elemente.AddRange(Array.FindAll(Zeichnung.Auswahlen.Dequeue(), Function(e) Passt(e, FilterType, FilterData)))
     End Sub
 
