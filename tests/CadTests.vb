@@ -187,12 +187,13 @@ Public Class CadTests
         Zeichnung.BlockEinfügen("Fenster", "NR|Nummer|F1")
         Zeichnung.ElementEinfügen("AcDbCircle")
         Dim a = AttListeÖffnen()
+        Dim Bearbeitet = Sub(Zeile As Integer, Spalte As Integer) GetType(DataGridView).GetMethod("OnCellEndEdit", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(a.L, {New DataGridViewCellEventArgs(Spalte, Zeile)})
         Ui.Run(Sub()
                    Assert.Equal({"Nummer", "Breite"}, a.L.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.HeaderText))
                    Assert.Equal({"T1", "885", "T2", "760", "F1", Nothing}, a.L.Rows.Cast(Of DataGridViewRow).SelectMany(Function(r) {r.Cells(0).Value, r.Cells(1).Value}))
 
                    a.L.Rows(1).Cells("BREITE").Value = "800"
-                   GetType(DataGridView).GetMethod("OnCellEndEdit", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(a.L, {New DataGridViewCellEventArgs(1, 1)})
+                   Bearbeitet(1, 1)
                    Assert.Equal("800", t2.Attribute(1).TextString)
 
                    a.L.Rows(1).Selected = True
@@ -213,6 +214,8 @@ Public Class CadTests
                    a.Wahl.SelectedIndex = 1
                    a.mnuTsOK1.PerformClick()
                    Assert.Equal({"Fenster", "1", "Tür", "2"}, a.L.Rows.Cast(Of DataGridViewRow).SelectMany(Function(r) {r.Cells(0).Value, r.Cells(1).Value}))
+                   a.Wahl.SelectedIndex = 0
+                   Bearbeitet(0, 0)
                    a.mnuTsOK2.PerformClick()
                    Assert.True(a.Visible And a.L.Enabled And a.mnuTS.Enabled)
                    a.Close()
