@@ -186,6 +186,7 @@ Public Class CadTests
         Dim t2 = Zeichnung.BlockEinfügen("Tür", "NR|Nummer|T2", "BREITE|Breite|760")
         Zeichnung.BlockEinfügen("Fenster", "NR|Nummer|F1")
         Zeichnung.ElementEinfügen("AcDbCircle")
+        t2.Attribute(1).Einzeilig = True
         Dim a = AttListeÖffnen()
         Dim Bearbeitet = Sub(Zeile As Integer, Spalte As Integer) GetType(DataGridView).GetMethod("OnCellEndEdit", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(a.L, {New DataGridViewCellEventArgs(Spalte, Zeile)})
         Ui.Run(Sub()

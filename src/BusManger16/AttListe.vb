@@ -239,12 +239,12 @@ Public Class AttListe
                 If AttArray(i).TagString = Name Then
                     Dim T As String = L.Rows(c).Cells(e.ColumnIndex).Value.ToString
                     Try
-                        ' The MText content is set before TextString. If either one throws, the
-                        ' attribute's MText content is set to empty.
+                        ' The MText content is set before TextString. A single-line attribute
+                        ' takes no MText content, so it gets the text as TextString alone.
                         AttArray(i).MTextAttributeContent = T
                         AttArray(i).TextString = T
                     Catch ex As Exception
-                        AttArray(i).MTextAttributeContent = ""
+                        AttArray(i).TextString = T
                     End Try
                 End If
             Next

@@ -622,10 +622,15 @@ Public Class Blockreferenz
     End Function
 End Class
 
-''' <summary>An attribute of a block reference; TextString and MTextAttributeContent are one text.</summary>
+''' <summary>
+''' An attribute of a block reference; TextString and MTextAttributeContent are one text. A
+''' single-line (Einzeilig) attribute takes no MText content.
+''' </summary>
 Public Class Attributreferenz
     Inherits Element
     Implements AutoCAD.AcadAttributeReference, BricscadDb.AcadAttributeReference
+
+    Public Einzeilig As Boolean
 
     Public Sub New()
         MyBase.New("AcDbAttribute")
@@ -639,6 +644,7 @@ Public Class Attributreferenz
             Return TextString
         End Get
         Set(ByVal value As String)
+            If Einzeilig Then Throw New COMException("Not a multiline attribute", &H80020009)
             TextString = value
         End Set
     End Property
