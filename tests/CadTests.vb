@@ -181,7 +181,7 @@ Public Class CadTests
 
     <Theory, InlineData(1S), InlineData(2S)>
     Public Sub AttributeListReadsWritesExportsAndHighlightsTheBlocks(ByVal Nr As Short)
-        Starten(Nr)
+        Dim Cad = Starten(Nr)
         Zeichnung.BlockEinfügen("Tür", "NR|Nummer|T1", "BREITE|Breite|885")
         Dim t2 = Zeichnung.BlockEinfügen("Tür", "NR|Nummer|T2", "BREITE|Breite|760")
         Zeichnung.BlockEinfügen("Fenster", "NR|Nummer|F1")
@@ -204,6 +204,10 @@ Public Class CadTests
                    Dim Tabelle As Tabelle = Zeichnung.Modellbereich.Elemente.OfType(Of Tabelle).Single()
                    Assert.Equal({Sp.AT(10), Nothing, "Nummer", "Breite", "T1", "885", "T2", "800", "F1", Nothing}, Tabelle.Zellen.Cast(Of Object))
                    Assert.Contains("(defun C:BlockInsertMove", Zeichnung.LogText())
+                   Application.OpenForms.Cast(Of Form).Single(Function(f) f.Text = Cad.Caption).Close()
+                   Ui.Answer(MsgBoxResult.Ok)
+                   a.mnuTsTabelle.PerformClick()
+                   Assert.True(a.Visible)
 
                    Assert.Equal(150, a.Filter.Bounds.Width)
                    a.Filter.Text = "BR"

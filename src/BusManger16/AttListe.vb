@@ -691,6 +691,7 @@ Public Class AttListe
                 End If
             End If
         Catch ex As Exception
+            Me.Visible = True
             MsgBox(ex.Message, MsgBoxStyle.SystemModal + MsgBoxStyle.Information + MsgBoxStyle.MsgBoxSetForeground, Sp.BuS(0))
             Me.Cursor = Cursors.Default
             L.Enabled = True
