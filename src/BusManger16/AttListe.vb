@@ -531,10 +531,13 @@ Public Class AttListe
                             GetAttributes.La(Position).We = AttArray(Position).TextString
                             GetAttributes.La(Position).BE = AttArray(Position).TagString
                             Try
-                                ' The prompt is read from the definition's entity at the same
-                                ' index. If that entity has no PromptString, the tag is used as
-                                ' the column header.
-                                GetAttributes.La(Position).Af = blockObje(Position).PromptString
+                                ' The prompt is read from the definition's attribute definition
+                                ' with the same tag. Without one, the tag is used as the column
+                                ' header.
+                                GetAttributes.La(Position).Af = GetAttributes.La(Position).BE
+                                For Each Def As Object In blockObje
+                                    If Def.ObjectName = "AcDbAttributeDefinition" AndAlso Def.TagString = GetAttributes.La(Position).BE Then GetAttributes.La(Position).Af = Def.PromptString
+                                Next
                             Catch ex As Exception
                                 GetAttributes.La(Position).Af = GetAttributes.La(Position).BE
                             End Try
@@ -549,7 +552,10 @@ Public Class AttListe
                             GetAttributes.La(Position).We = AttArray(Position).MTextAttributeContent
                             GetAttributes.La(Position).BE = AttArray(Position).TagString
                             Try
-                                GetAttributes.La(Position).Af = blockObje(Position).PromptString
+                                GetAttributes.La(Position).Af = GetAttributes.La(Position).BE
+                                For Each Def As Object In blockObje
+                                    If Def.ObjectName = "AcDbAttributeDefinition" AndAlso Def.TagString = GetAttributes.La(Position).BE Then GetAttributes.La(Position).Af = Def.PromptString
+                                Next
                             Catch ex As Exception
                                 GetAttributes.La(Position).Af = GetAttributes.La(Position).BE
                             End Try
