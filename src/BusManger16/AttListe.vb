@@ -223,9 +223,10 @@ Public Class AttListe
 #End Region
 #Region "Bestückungsliste bearbeiten"
     Private Sub L_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles L.CellEndEdit
-        ' Edits are written back only in rows read in mode 0, whose Tag holds the block reference.
-        ' The column Name is the attribute tag, so every attribute with that tag gets the new text.
-        If Not L.Rows(e.RowIndex).Tag Is Nothing Then
+        ' Edits are written back only in mode 0, read from the registry rather than from the combo
+        ' box, and only in rows read in mode 0, whose Tag holds the block reference. The column
+        ' Name is the attribute tag, so every attribute with that tag gets the new text.
+        If CInt(Reg.Lesen(Key, "WAHL")) = 0 And Not L.Rows(e.RowIndex).Tag Is Nothing Then
             '0 = möglichst Genau
             '1 = möglichst wenige
             Dim AttArray As Array
