@@ -1,5 +1,3 @@
-Imports CadStandIn
-
 ''' <summary>
 ''' The CAD jobs, run through the program against the CAD stand-in (stubs/CadStandIn): AutoCAD is
 ''' CadNr 1, BricsCAD 2.
