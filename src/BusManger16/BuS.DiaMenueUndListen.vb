@@ -445,7 +445,7 @@ Partial Class BuS
                     ' matches "_name_" anywhere in the full path. Renaming to "Intro" is refused
                     ' if any file contains "_Intro_" or "_INTRO_", unless the page renamed is
                     ' "INTRO" itself, whose files then only change case.
-                    If InStr(AllDateien(i).ToString, "_" & SeitennamenNach & "_", CompareMethod.Text) <> 0 And StrComp(SeitennamenNach, SeitennamenVor, CompareMethod.Text) <> 0 Then
+                    If InStr(AllDateien(i), "_" & SeitennamenNach & "_", CompareMethod.Text) <> 0 And StrComp(SeitennamenNach, SeitennamenVor, CompareMethod.Text) <> 0 Then
                         MsgBox(Sp.Ln(14), MsgBoxStyle.Information + MsgBoxStyle.SystemModal + MsgBoxStyle.MsgBoxSetForeground, Sp.BuS(0))
                         SNL.Rows(e.RowIndex).Cells("SNL_SP1").Value = SeitennamenVor
                         aktuall = True
@@ -465,14 +465,14 @@ Partial Class BuS
             For i = 0 To AllDateien.Length - 1
                 ' Like the duplicate test, this match ignores case because both sides are
                 ' upper-cased. InStr returns 0 only when the text is not found.
-                If InStr(AllDateien(i).ToString.ToUpper, "_" & SeitennamenVor.ToUpper & "_", CompareMethod.Binary) <> 0 Then
+                If InStr(AllDateien(i).ToUpper, "_" & SeitennamenVor.ToUpper & "_", CompareMethod.Binary) <> 0 Then
                     OrginalName = AllDateien(i)
                     ' The new name keeps everything from the last underscore of the old file name
                     ' onward. InStrRev gives a 1-based position, so subtracting 1 makes it a
                     ' 0-based start for Substring, and the kept suffix begins with "_". Example: a
                     ' file ending "Alt_.TXT" renamed to "Neu" becomes Pfad & DateiKennung &
                     ' "Neu_.TXT".
-                    TempName = Pfad & DateiKennung & SeitennamenNach & AllDateien(i).ToString.Substring(InStrRev(OrginalName, "_", -1, CompareMethod.Binary) - 1)
+                    TempName = Pfad & DateiKennung & SeitennamenNach & AllDateien(i).Substring(InStrRev(OrginalName, "_", -1, CompareMethod.Binary) - 1)
                     '----------------------------------------------------------------------- Bild austauschen
                     If IO.File.Exists(OrginalName) = True Then
                         ' The file moves in four steps: copy to temp.ASK, delete the original,
