@@ -59,8 +59,7 @@ Partial Class BuS
     End Sub
 
     Private Sub Hilfe_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles nmuDiaHilfe.Click
-        Dim Datei As String = "bildliste.html"
-        BsFu.HilfeDateiStart(Datei)
+        BsFu.HilfeDateiStart("bildliste.html")
     End Sub
 
     '----------------------------------------------------------------------- Kontextmenü nur aktiv bei der Anzeige in New VerzeichnissListe
@@ -289,8 +288,7 @@ Partial Class BuS
     End Sub
 
     Private Sub mnuSVLhilfe_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSVLhilfe.Click
-        Dim Datei As String = "verzeichnissliste.html"
-        BsFu.HilfeDateiStart(Datei)
+        BsFu.HilfeDateiStart("verzeichnissliste.html")
     End Sub
 
     '----------------------------------------------------------------------- Kontextmenü nur aktiv bei der Anzeige in New SeitenListe
