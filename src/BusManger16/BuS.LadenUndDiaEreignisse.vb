@@ -322,7 +322,7 @@ Partial Class BuS
         VN_EinträgeSichern()
         ' Bounds and splitters are saved only in the normal state, so a maximised or minimised
         ' size never overwrites the restored layout.
-        If WindowState = 0 Then
+        If WindowState = FormWindowState.Normal Then
             Reg.Schreiben(Key, "L", Left)
             Reg.Schreiben(Key, "T", Top)
             Reg.Schreiben(Key, "W", Width)
@@ -340,7 +340,7 @@ Partial Class BuS
     End Sub
 
     Private Sub BuS_Move(sender As Object, e As EventArgs) Handles Me.Move
-        If WindowState = 0 Then
+        If WindowState = FormWindowState.Normal Then
             If aktuall = True Then
                 Dim screen0 As System.Windows.Forms.Screen = Nothing
                 Dim screen1 As System.Windows.Forms.Screen = Nothing
