@@ -159,13 +159,11 @@ Partial Class BuS
         'ACAD Version laden
         Dim ux As Array
         Dim i0 As Short
-        Dim ursprung As String
 
         ' Each entry holds fields split by "|"; only the first is listed. The entry at index
         ' ACadVersion becomes the shown choice.
         For i0 = 0 To AcadSchlüsselNamen.Length - 1
-            ursprung = AcadSchlüsselNamen(i0)
-            ux = ursprung.Split("|")
+            ux = AcadSchlüsselNamen(i0).Split("|")
             CAD_VL1.Items.Add(ux(0))
             If ACadVersion = i0 Then
                 CAD_VL1.Text = ux(0)
@@ -174,8 +172,7 @@ Partial Class BuS
 
         'BCAD Version laden
         For i0 = 0 To BcadSchlüsselNamen.Length - 1
-            ursprung = BcadSchlüsselNamen(i0)
-            ux = ursprung.Split("|")
+            ux = BcadSchlüsselNamen(i0).Split("|")
             CAD_VL2.Items.Add(ux(0))
             If BCadVersion = i0 Then
                 CAD_VL2.Text = ux(0)
