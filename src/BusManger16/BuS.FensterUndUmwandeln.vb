@@ -36,12 +36,12 @@ Partial Friend Class BuS
         Try
             ' The last "_" part of the layer name picks the contour: "Wand_01" matches outer,
             ' "Wand_02" inner. A name without "_" is compared whole.
-            Dim xx2 As Array = obj.Layer.ToString.Split("_")
+            Dim LayerTeile As Array = obj.Layer.ToString.Split("_")
             ' The layer name is read before the source is deleted, so the region can take the same
             ' layer.
-            Dim xx3 = obj.Layer.ToString
-            If Außenkontur And xx2(xx2.Length - 1) = "01" Then geändert = True
-            If Not Außenkontur And xx2(xx2.Length - 1) = "02" Then geändert = True
+            Dim LayerName = obj.Layer.ToString
+            If Außenkontur And LayerTeile(LayerTeile.Length - 1) = "01" Then geändert = True
+            If Not Außenkontur And LayerTeile(LayerTeile.Length - 1) = "02" Then geändert = True
             If geändert = True Then
                 Select Case Definitionen.CadNr
                     Case 1
@@ -61,7 +61,7 @@ Partial Friend Class BuS
                                     oj(i) = objX(i)
                                 Next
                                 objC = Definitionen.ACadObj.ActiveDocument.ModelSpace.AddRegion(oj)
-                                objC(0).Layer = xx3
+                                objC(0).Layer = LayerName
                                 objC(0).Update()
                                 obj2 = objC(0)
                                 For i As Int16 = 0 To objX.Length - 1
@@ -71,7 +71,7 @@ Partial Friend Class BuS
                                 Dim objC As Array, oj(0) As Object
                                 oj(0) = obj
                                 objC = Definitionen.ACadObj.ActiveDocument.ModelSpace.AddRegion(oj)
-                                objC(0).Layer = xx3
+                                objC(0).Layer = LayerName
                                 objC(0).Update()
                                 ' The circle itself is the boundary, so it can only be deleted
                                 ' after AddRegion.
@@ -95,10 +95,10 @@ Partial Friend Class BuS
                                         oj(i) = objX(i)
                                     Next
                                     Dim objC As Array = Definitionen.BCadObj.ActiveDocument.ModelSpace.AddRegion(oj)
-                                    objC(0).Layer = xx3
+                                    objC(0).Layer = LayerName
                                     objC(0).Update()
                                     obj2 = objC(0)
-                                    obj2.Layer = xx3
+                                    obj2.Layer = LayerName
                                     For i As Int16 = 0 To objX.Length - 1
                                         oj(i).delete()
                                     Next
@@ -108,7 +108,7 @@ Partial Friend Class BuS
                                 oj(0) = obj
 
                                 Dim objC As Array = Definitionen.BCadObj.ActiveDocument.ModelSpace.AddRegion(oj)
-                                objC(0).Layer = xx3
+                                objC(0).Layer = LayerName
                                 objC(0).Update()
                                 obj.delete()
                                 obj2 = objC(0)
