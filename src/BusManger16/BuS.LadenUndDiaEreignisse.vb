@@ -509,8 +509,8 @@ Partial Class BuS
         PB29.DragDrop, PB28.DragDrop, PB27.DragDrop, PB26.DragDrop, PB25.DragDrop, PB24.DragDrop, PB23.DragDrop, PB22.DragDrop, PB21.DragDrop, PB20.DragDrop, _
         PB19.DragDrop, PB18.DragDrop, PB17.DragDrop, PB16.DragDrop, PB15.DragDrop, PB14.DragDrop, PB13.DragDrop, PB12.DragDrop, PB11.DragDrop, PB10.DragDrop, _
         PB9.DragDrop, PB8.DragDrop, PB7.DragDrop, PB6.DragDrop, PB5.DragDrop, PB4.DragDrop, PB3.DragDrop, PB2.DragDrop
-        Dim WasAlist As String
-        Dim WasPNG As String
+        Dim QuellDatei As String
+        Dim ZielDatei As String
         Dim i As Short
 
         '** Drag and Drop, Bilder verschieben
@@ -527,17 +527,17 @@ Partial Class BuS
 
             ' Dia-Dateien kopieren
             For i = 0 To 3
-                WasAlist = DiaMoveObj.Tag.ToString & exname(i)
-                WasPNG = sender.Tag.ToString & exname(i)
+                QuellDatei = DiaMoveObj.Tag.ToString & exname(i)
+                ZielDatei = sender.Tag.ToString & exname(i)
                 ' RenameFile fails when the new name already exists. Deleting the target slot's
                 ' files first clears that when both slots share one folder.
-                If IO.File.Exists(WasPNG) = True Then IO.File.Delete(WasPNG)
+                If IO.File.Exists(ZielDatei) = True Then IO.File.Delete(ZielDatei)
                 ' RenameFile takes only a new name, so the files stay in the source slot's folder.
                 ' InStrRev is 1-based and gives the position of the last "\", which as a 0-based
                 ' Substring start skips the backslash. Example: Tag "C:\Lib\P12" has its last "\"
                 ' at 7, and Substring(7) is "P12", giving "P12.DWG".
-                WasPNG = sender.Tag.ToString.Substring(InStrRev(sender.Tag.ToString, "\")) & exname(i)
-                If IO.File.Exists(WasAlist) = True Then My.Computer.FileSystem.RenameFile(WasAlist, WasPNG)
+                ZielDatei = sender.Tag.ToString.Substring(InStrRev(sender.Tag.ToString, "\")) & exname(i)
+                If IO.File.Exists(QuellDatei) = True Then My.Computer.FileSystem.RenameFile(QuellDatei, ZielDatei)
             Next
             DiaMarkieren(sender)
         End If
