@@ -228,7 +228,7 @@ Partial Friend Class BuS
                                       CStr(sliv), CStr(sliv6)}
 
                 ' The new page becomes the selected page of the folder row.
-                SVL.Rows(SVL.SelectedRows(0).Index).Cells("SVL_SNgewählt").Value = sl(0).ToString
+                SVL.Rows(SVL.SelectedRows(0).Index).Cells("SVL_SNgewählt").Value = sl(0)
 
                 f = f0 & DateiKennung & sl(0) & "_.TXT"
                 If System.IO.File.Exists(f) Then
