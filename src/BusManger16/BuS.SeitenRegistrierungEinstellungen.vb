@@ -19,10 +19,8 @@ Partial Friend Class BuS
         ' throws.
         Dim zelle As DataGridViewTextBoxCell = SNL.SelectedCells(0)
         Dim wert As String = sender.tag
-        Dim col As String
 
-        col = SNL.Columns(zelle.ColumnIndex).Name
-        Select Case col
+        Select Case SNL.Columns(zelle.ColumnIndex).Name
 
             Case "SNL_SP5", "SNL_SP6"
                 ' The row is written and saved only when the value really changes, so choosing the
@@ -255,7 +253,6 @@ Partial Friend Class BuS
         Dim f0 As String
         Dim Filenames As Array
         Dim i As Int16
-        Dim dummy As DataGridViewRow
 
         aktuall = False
         seite = SNL.SelectedCells(0).Value.ToString
@@ -281,8 +278,7 @@ Partial Friend Class BuS
                 Exit Sub
             End Try
 
-            dummy = SNL.Rows(SNL.SelectedCells(0).RowIndex)
-            SNL.Rows.Remove(dummy)
+            SNL.Rows.Remove(SNL.Rows(SNL.SelectedCells(0).RowIndex))
             aktuall = True
 
             ' The folder's selected page falls back to the first remaining row, or to empty when
