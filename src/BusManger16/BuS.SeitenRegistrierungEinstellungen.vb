@@ -369,7 +369,7 @@ Partial Friend Class BuS
     ''' Strasse, PLZ, Ort, Land, eMail, Haendler, Bem.
     ''' </summary>
     Private Sub regFirmaW_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles regFirmaW.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             regAnredeW.Focus()
         End If
     End Sub
@@ -386,7 +386,7 @@ Partial Friend Class BuS
 
 
     Private Sub regAnredeW_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles regAnredeW.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             regVornamenW.Focus()
         End If
     End Sub
@@ -398,7 +398,7 @@ Partial Friend Class BuS
 
 
     Private Sub regVornamenW_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles regVornamenW.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             regNamenW.Focus()
         End If
     End Sub
@@ -412,7 +412,7 @@ Partial Friend Class BuS
 
 
     Private Sub regNamenW_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles regNamenW.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             regStrasseW.Focus()
         End If
     End Sub
@@ -426,7 +426,7 @@ Partial Friend Class BuS
 
 
     Private Sub regStrasseW_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles regStrasseW.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             regPzlW.Focus()
         End If
     End Sub
@@ -440,7 +440,7 @@ Partial Friend Class BuS
 
 
     Private Sub regPzlW_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles regPzlW.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             regOrtW.Focus()
         End If
     End Sub
@@ -454,7 +454,7 @@ Partial Friend Class BuS
 
 
     Private Sub regOrtW_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles regOrtW.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             regLandW.Focus()
         End If
     End Sub
@@ -468,7 +468,7 @@ Partial Friend Class BuS
 
 
     Private Sub regLandW_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles regLandW.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             regEmailW.Focus()
         End If
     End Sub
@@ -482,7 +482,7 @@ Partial Friend Class BuS
 
 
     Private Sub regEmailW_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles regEmailW.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             regHaendlerW.Focus()
         End If
     End Sub
@@ -498,7 +498,7 @@ Partial Friend Class BuS
     Private Sub regHaendlerW_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles regHaendlerW.KeyPress
         ' Unlike the other fields, Enter here moves on only while aktuall is True.
         If aktuall Then
-            If e.KeyChar = Chr(13) Then
+            If e.KeyChar = ControlChars.Cr Then
                 regBemW.Focus()
             End If
         End If
