@@ -107,15 +107,15 @@ Partial Friend Class BuS
         Dim f As String
         Dim f0 As String
         Dim s(9) As String
-        Dim SNL8 As String
+        Dim seite As String
 
         ' Needs a selected row in SVL, or SelectedRows(0) throws.
         f0 = SVL.Rows(SVL.SelectedRows(0).Index).Cells("SVL_Pfad").Value.ToString
-        SNL8 = SNL.Rows(index).Cells("SNL_SP1").Value.ToString
+        seite = SNL.Rows(index).Cells("SNL_SP1").Value.ToString
 
-        f = f0 & DateiKennung & SNL8 & "_.TXT"
+        f = f0 & DateiKennung & seite & "_.TXT"
 
-        s(0) = SNL8
+        s(0) = seite
         ' The time is written in the current culture's format.
         s(1) = Date.Now.ToString
         s(2) = SNL.Rows(index).Cells("SNL_SP2").Value
