@@ -507,9 +507,7 @@ Zurücksetzen:
 
             InfoTextMnuAnzeigen()
         Catch ex As Exception
-            Dim meldung As String
-            meldung = Sp.BuS(0) & ": Fehler beim Löschen"
-            FehlerMeldung(meldung)
+            FehlerMeldung(Sp.BuS(0) & ": Fehler beim Löschen")
         End Try
 
 
