@@ -609,13 +609,13 @@ Public Class AttListe
         Dim RCount As Integer 'Anzahl der eingelesene Block Referenzen
         Dim CCount As Integer 'Anzahl der Atrribute des Blockes
         Dim Breite As Double
-        Dim Toleranz As Double
+        Dim Zeilenhöhe As Double
         Dim Mp As Object = New Double() {0, 0, 0}
         'Öffnen
         RCount = L.Rows.Count
         CCount = L.Columns.Count
         Breite = 50
-        Toleranz = 5
+        Zeilenhöhe = 5
         Try
             If RCount > 0 And CCount > 0 Then
 
@@ -630,7 +630,7 @@ Public Class AttListe
                             ' units high and every column 50 wide. The table has two extra rows
                             ' for the title and the headers, so 5 grid rows give 7 table rows,
                             ' placed at the model space origin.
-                            ATabelle = ACadObj.ActiveDocument.ModelSpace.AddTable(Mp, RCount + 2, CCount, Toleranz, Breite)
+                            ATabelle = ACadObj.ActiveDocument.ModelSpace.AddTable(Mp, RCount + 2, CCount, Zeilenhöhe, Breite)
                             '------------------------------------------------
                             ATabelle.SetCellDataType(0, 0, AutoCAD.AcValueDataType.acString, AutoCAD.AcValueUnitType.acUnitless)
                             ATabelle.SetCellValue(0, 0, Sp.AT(10))
@@ -661,7 +661,7 @@ Public Class AttListe
                             BlockInsertMove()
                         Case 2 ' Bricscad
                             AppActivate(BCadObj.Caption)
-                            BTabelle = BCadObj.ActiveDocument.ModelSpace.AddTable(Mp, RCount + 2, CCount, Toleranz, Breite)
+                            BTabelle = BCadObj.ActiveDocument.ModelSpace.AddTable(Mp, RCount + 2, CCount, Zeilenhöhe, Breite)
                             '------------------------------------------------
                             BTabelle.SetCellDataType(0, 0, BricscadDb.AcValueDataType.acString, BricscadDb.AcValueUnitType.acUnitless)
                             BTabelle.SetCellValue(0, 0, Sp.AT(10))
