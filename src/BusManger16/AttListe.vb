@@ -514,12 +514,12 @@ Public Class AttListe
     Private Function GetAttributes(blockObj As Object) As LiAtt
         Dim Position As Object
         Dim AttArray As Array
-        Dim blockObje As Object
+        Dim blockDef As Object
         GetAttributes = New LiAtt
         Try
-            blockObje = SearchBlockRef(blockObj.Name)
+            blockDef = SearchBlockRef(blockObj.Name)
             '----------------------------------------------
-            If (blockObj Is Nothing) = False Or (blockObje Is Nothing) = False Then
+            If (blockObj Is Nothing) = False Or (blockDef Is Nothing) = False Then
                 Select Case CadNr
                     Case 1 'auto cad
                         AttArray = blockObj.getAttributes
@@ -536,7 +536,7 @@ Public Class AttListe
                                 ' with the same tag. Without one, the tag is used as the column
                                 ' header.
                                 GetAttributes.La(Position).Af = GetAttributes.La(Position).BE
-                                For Each Def As Object In blockObje
+                                For Each Def As Object In blockDef
                                     If Def.ObjectName = "AcDbAttributeDefinition" AndAlso Def.TagString = GetAttributes.La(Position).BE Then GetAttributes.La(Position).Af = Def.PromptString
                                 Next
                             Catch ex As Exception
@@ -554,7 +554,7 @@ Public Class AttListe
                             GetAttributes.La(Position).BE = AttArray(Position).TagString
                             Try
                                 GetAttributes.La(Position).Af = GetAttributes.La(Position).BE
-                                For Each Def As Object In blockObje
+                                For Each Def As Object In blockDef
                                     If Def.ObjectName = "AcDbAttributeDefinition" AndAlso Def.TagString = GetAttributes.La(Position).BE Then GetAttributes.La(Position).Af = Def.PromptString
                                 Next
                             Catch ex As Exception
