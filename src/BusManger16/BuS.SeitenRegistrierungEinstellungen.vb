@@ -360,7 +360,7 @@ Partial Friend Class BuS
         If aktuall Then Reg.Schreiben(Key, "LG", LG_Wert.Value)
     End Sub
 
-    Private Sub D1M_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles LG_Messen.Click
+    Private Sub LG_Messen_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles LG_Messen.Click
         If aktuall Then CAD.Eingabe_Messen(Me, Me.LG_Wert)
     End Sub
 
