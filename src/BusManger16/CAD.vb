@@ -381,13 +381,13 @@ Class CAD
                     Dim Solid2 As AutoCAD.Acad3DSolid = CType(obj2, AutoCAD.Acad3DSolid)
                     Call Solid1.Boolean(AutoCAD.AcBooleanType.acSubtraction, Solid2)
 
-                    NewSolid = CType(Solid1, AutoCAD.Acad3DSolid)
+                    NewSolid = Solid1
                 Case 2 'BricsCad
                     Dim Solid1 As BricscadDb.Acad3DSolid = CType(obj1, BricscadDb.Acad3DSolid)
                     Dim Solid2 As BricscadDb.Acad3DSolid = CType(obj2, BricscadDb.Acad3DSolid)
                     Call Solid1.Boolean(BricscadDb.AcBooleanType.acSubtraction, Solid2)
 
-                    NewSolid = CType(Solid1, BricscadDb.Acad3DSolid)
+                    NewSolid = Solid1
             End Select
             ' For CadNr 0 NewSolid stays Nothing, so this line throws and ends in the error
             ' branch.
