@@ -578,7 +578,6 @@ Class CAD
     ''' <returns>Werte als Objekt</returns>
     Public Shared Function ParameterGet(ByVal VariableNamen As String)
         Dim CadObj As Object = Nothing
-        Dim Wert As Object = Nothing
         Try
 
             Select Case CadNr
@@ -587,8 +586,7 @@ Class CAD
                 Case 2 'BricsCad
                     CadObj = BCadObj
             End Select
-            Wert = CadObj.ActiveDocument.getVariable(VariableNamen)
-            Return (Wert)
+            Return CadObj.ActiveDocument.getVariable(VariableNamen)
         Catch ex As Exception
             MsgBox("Fehler beim Lesen der Variabel: " & VariableNamen)
             Return Nothing
