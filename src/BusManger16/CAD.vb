@@ -331,7 +331,6 @@ Class CAD
     Public Shared Function addExtruded(ByRef regionObj As Object, ByRef Höhe As Double, ByRef VerWinkel As Double)
         Try
             addExtruded = Nothing
-            Dim Winkel As Double = VerWinkel
             Select Case CadNr
                 Case 1 'Acad
                     ' Uses Bereich, so the solid goes into the current space.
@@ -340,7 +339,7 @@ Class CAD
 
                     Return addExtruded
                 Case 2 'BricsCad
-                    addExtruded = Bereich.AddExtrudedSolid(regionObj, Höhe, Winkel)
+                    addExtruded = Bereich.AddExtrudedSolid(regionObj, Höhe, VerWinkel)
                     regionObj.delete()
                     Return addExtruded
             End Select
