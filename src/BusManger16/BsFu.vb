@@ -186,8 +186,6 @@ Class BsFu
 
 
     Public Shared Sub HilfeDateiStart(ByRef htmName As String)
-        Dim True_ As Boolean = True
-
         Dim hilfePfad As String
 
         Dim psAddress, psAddress2, psName, psName2 As String
@@ -225,8 +223,7 @@ Class BsFu
                     Case Else
                         address = psName2
                 End Select
-            ' True_ lets this case match a True result.
-            Case True_
+            Case True
                 Select Case htmName
                     Case "*INFO*"
                         address = psAddress
