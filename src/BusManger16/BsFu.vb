@@ -431,14 +431,14 @@ Class BsFu
     Public Shared Function UpdateDatenVerzeichnisLesen() As Array
 
 
-        Dim htmName As String
-        htmName = Reg.Lesen("Pfad", "Temp") & UrlDateiNamen
+        Dim tempDatei As String
+        tempDatei = Reg.Lesen("Pfad", "Temp") & UrlDateiNamen
 
 
         Using WC = New WebClient
             Try
-                WC.DownloadFile(UrlDatenPfad1 & UrlDateiNamen, htmName)
-                Return File.ReadAllLines(htmName)
+                WC.DownloadFile(UrlDatenPfad1 & UrlDateiNamen, tempDatei)
+                Return File.ReadAllLines(tempDatei)
             Catch ex As Exception
                 Return Nothing
             End Try
@@ -449,15 +449,15 @@ Class BsFu
 
     Public Shared Function UpdateDatenDateienLesen(ByVal Verzeichnis As String) As Array
 
-        Dim htmName As String
+        Dim tempDatei As String
         ' The folder is encoded as one path segment: "Mein Ordner" becomes "Mein%20Ordner/".
         Dim NewUrlDatenPfad1 As String = UrlDatenPfad1 & URLEncode(Verzeichnis) & "/"
-        htmName = Reg.Lesen("Pfad", "Temp") & UrlDateiNamen
+        tempDatei = Reg.Lesen("Pfad", "Temp") & UrlDateiNamen
 
         Using WC = New WebClient
             Try
-                WC.DownloadFile(NewUrlDatenPfad1 & UrlDateiNamen, htmName)
-                Return File.ReadAllLines(htmName)
+                WC.DownloadFile(NewUrlDatenPfad1 & UrlDateiNamen, tempDatei)
+                Return File.ReadAllLines(tempDatei)
             Catch ex As Exception
                 Return Nothing
             End Try
